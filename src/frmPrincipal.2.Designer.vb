@@ -1,0 +1,52 @@
+Partial Class frmPrincipal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuCadastrosPermissoesAcesso As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuAjuda As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCadastrosMensagensFaturasCCT As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFaturasCancelamentos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFaturasCancelamentosFaturas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFaturasCancelamentosBaixas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuRelatoriosSeparador1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuRelatoriosFaturasCanceladas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuRelatoriosBaixasCanceladas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuRelatoriosSeparador3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuFerramentasTrocarUsuario As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFerramentasSeparador1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuFerramentasTrocarEmpresa As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFerramentasSeparador2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuFaturasCancelamentosFaturasLote As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCadastrosBancos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCadastrosSeparador4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuManutencao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuManutencaoLimparOtimizarTabelas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFerramentasSeparador3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuFerramentasBancoDados As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFerramentasBancoDadosCriarBackup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFerramentasBancoDadosRestaurarBackup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFerramentasBancoDadosSeparador1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuFerramentasBancoDadosParametrosConexao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuManutencaoAtualizarTabelaConfiguracao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents labelSpring As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents labelVersao As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents labelVersaoSistema As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents MenuFaturasCancelamentosBaixasLote As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFaturasCancelamentosSeparador1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuBoletos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuBoletosGerarBoletosArquivoRemessa As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuBoletosProcessarArquivoRetorno As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuImportacao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuImportacaoRMFluxus As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuImportacaoRMFluxusFaturas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuImportacaoRMFluxusParcelas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCadastrosFaturasAvulsasCCT As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCadastrosFaturasJuros As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFerramentasSeparador4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuFerramentasAbrirPastaAutoUpdate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuAjudaNotasVersao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuAjudaSobre As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuAjudaVerificarAtualizacoes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuAjudaSeparador1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuBoletosSeparador1 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmPrincipal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuPrincipal As MenuStripEx
+    Friend WithEvents MenuCadastros As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCadastrosEmpresa As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCadastrosSeparador1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuCadastrosClientes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCadastrosContatos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCadastrosConcessoes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCadastrosSeparador3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuCadastrosAliquotasPisCofinsRgrTfsee As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCadastrosIndicesIgpm As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCadastrosSeparador5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuCadastrosSair As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFaturas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFaturasImportarFaturasAvc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFaturasVisualizarEnviarFaturas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuRelatorios As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFaturasSeparador1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuFaturasBaixas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFaturasBaixasManual As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFerramentas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFerramentasConfiguracoes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuRelatoriosSeparador2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuRelatoriosParcelasAberto As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuRelatoriosParcelasPagas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCadastrosSeparador2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuIntegracao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuIntegracaoContabilidade As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuIntegracaoContabilidadeLancamento As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuRelatoriosEspelhoFaturasEmitidas As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFerramentasSamp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuIntegracaoContabilidadeEstorno As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFaturasBaixasAutomatica As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuRelatoriosListagemClientes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuRelatoriosListagemContatos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuRelatoriosListagemUsuarios As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents labelHost As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents labelHostname As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents labelSeparador1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents labelDBase As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents labelNomeDatabase As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents labelSeparador3 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents labelUsuario As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents labelUsername As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents labelSeparador2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents labelEmpresa As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents labelNomeEmpresa As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents MenuFerramentasGerarAvcBaixaAutomatica As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCadastrosContasUsuarios As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCadastrosSeparador6 As System.Windows.Forms.ToolStripSeparator
+End Class

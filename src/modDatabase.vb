@@ -1,0 +1,173 @@
+Imports ADODB
+
+Module modDatabase
+
+    Dim dbConnection As New ADODB.Connection
+    Dim dbCommand As New ADODB.Command
+
+    ' obtém o driver adequado 
+    Dim connectionStringDriver As String = GetMySqlDriver()
+
+    ''' <summary>
+    ''' Drivers are checked newest first, and the first one installed wins. Returns "" when none is
+    ''' found, which Conectar reports instead of trying to connect.
+    ''' </summary>
+    Private Function GetMySqlDriver() As String
+        If RegKeyExists("HKEY_LOCAL_MACHINE\SOFTWARE\ODBC\ODBCINST.INI\ODBC Drivers\MySQL ODBC 5.3 Unicode Driver") Then
+            Return "Driver={MySQL ODBC 5.3 Unicode Driver}"
+        ElseIf RegKeyExists("HKEY_LOCAL_MACHINE\SOFTWARE\ODBC\ODBCINST.INI\ODBC Drivers\MySQL ODBC 5.2 Unicode Driver") Then
+            Return "Driver={MySQL ODBC 5.2 Unicode Driver}"
+        ElseIf RegKeyExists("HKEY_LOCAL_MACHINE\SOFTWARE\ODBC\ODBCINST.INI\ODBC Drivers\MySQL ODBC 5.1 Driver") Then
+            Return "Driver={MySQL ODBC 5.1 Driver}"
+        ElseIf RegKeyExists("HKEY_LOCAL_MACHINE\SOFTWARE\ODBC\ODBCINST.INI\ODBC Drivers\MySQL ODBC 3.51 Driver") Then
+            Return "Driver={MySQL ODBC 3.51 Driver}"
+        Else
+            Return ""
+        End If
+    End Function
+
+    Public Function Conectar(ByVal dbHostname As String, ByVal dbPort As String, _
+                             ByVal dbDatabase As String, ByVal dbUsername As String, _
+                             ByVal dbPassword As String) As String
+
+        ' verifica se há drivers mysql no PC do usuário
+        If connectionStringDriver = "" Then
+            Return "Nenhum driver ODBC compatível está disponível!"
+        End If
+
+        Try
+
+            dbConnection.Mode = ADODB.ConnectModeEnum.adModeReadWrite
+            dbConnection.CursorLocation = ADODB.CursorLocationEnum.adUseServer
+
+            dbConnection.ConnectionString = connectionStringDriver _
+                                            & ";Server=" & dbHostname _
+                                            & ";Port=" & dbPort _
+                                            & ";Database=" & dbDatabase _
+                                            & ";User=" & dbUsername & "; Password=" & dbPassword & ";Option=3;"
+
+            dbConnection.Open()
+            Return ""
+
+        Catch ex As Exception
+
+            Return FormatErrorMessage(ex.Message)
+
+        End Try
+
+    End Function
+
+    Public Function Desconectar() As String
+        Try
+            dbConnection.Close()
+            Return ""
+        Catch ex As Exception
+            Return FormatErrorMessage(ex.Message)
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Returns "" when the query yields rows, "-1" when it yields none, and the cleaned error text
+    ''' otherwise. Callers must tell these three cases apart.
+    ''' </summary>
+    Public Function Consultar(ByVal sql As String, ByRef rs As ADODB.Recordset) As String
+        Try
+
+            ' define se rs irá trabalhar com o banco principal
+            dbCommand.ActiveConnection = dbConnection
+            dbCommand.CommandType = ADODB.CommandTypeEnum.adCmdText
+            dbCommand.CommandText = sql
+
+            rs.LockType = ADODB.LockTypeEnum.adLockOptimistic
+            rs.CursorType = ADODB.CursorTypeEnum.adOpenKeyset
+            ' A client-side cursor makes RecordCount below report the real row count.
+            rs.CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            rs.Open(dbCommand)
+
+            If rs.RecordCount > 0 Then
+                Return ""
+            Else
+                Return "-1"
+            End If
+
+        Catch ex As Exception
+            Return FormatErrorMessage(ex.Message)
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' recordsAffected receives the number of rows the statement changed.
+    ''' </summary>
+    Public Function Executar(ByVal sql As String, Optional ByRef recordsAffected As Integer = Nothing) As String
+
+        Try
+            dbConnection.Execute(sql, recordsAffected)
+            Return ""
+        Catch ex As Exception
+            Return FormatErrorMessage(ex.Message)
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' Drops every bracketed segment along with its brackets, so "[a][b] Falha" becomes " Falha".
+    ''' An unclosed "[" drops the rest of the message.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Function FormatErrorMessage(ByVal pMessage As String) As String
+        Dim i As Integer
+        Dim result As String
+
+        result = ""
+        For i = 1 To pMessage.Length
+            If Mid(pMessage, i, 1) = "[" Then
+                Do Until i > pMessage.Length OrElse Mid(pMessage, i, 1) = "]"
+                    i = i + 1
+                Loop
+            Else
+                result = result & Mid(pMessage, i, 1)
+            End If
+        Next
+        Return result
+    End Function
+
+    Sub FillDataGrid(ByVal sql As String, ByRef pDataGridView As DataGridView)
+
+        Dim rs As New ADODB.Recordset
+
+        Try
+
+            Dim da As New System.Data.OleDb.OleDbDataAdapter
+            Dim ds As New DataSet("Pesquisa")
+
+            Dim strResult As String
+            strResult = FatTransmissão.NET.Consultar(sql, rs)
+
+            ' The grid is rebuilt only on "". An empty result or an error leaves the previous grid
+            ' as it was, and the text from Consultar is not shown.
+            If strResult = "" Then
+                ' Clearing first keeps the columns of an earlier query from staying beside the new
+                ' ones.
+                pDataGridView.Columns.Clear()
+                ' Copies the ADO recordset rows into the "Tabela" table of the DataSet.
+                da.Fill(ds, rs, "Tabela")
+                pDataGridView.DataSource = ds
+                pDataGridView.DataMember = "Tabela"
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Mensagem do sistema", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign)
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Returns the ADO object state as an Integer, such as closed or open.
+    ''' </summary>
+    Function getEstadoConexao() As Integer
+        Return dbConnection.State
+    End Function
+
+
+End Module
