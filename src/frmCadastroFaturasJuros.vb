@@ -82,7 +82,7 @@ Public Class frmCadastroFaturasJuros
                 mesAtual = dtaVencimentoRef.Month
 
                 'Para cada mês da competência ... **
-                For Each data In datas
+                For Each data As Date In datas
 
                     dtaCompetencia = DateSerial(data.Year, data.Month, 0)   'Comando para retornar o último dia do mês anterior **
 

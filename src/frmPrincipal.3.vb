@@ -40,7 +40,7 @@ Partial Public Class frmPrincipal
             If usuario.id = 0 Then
                 Select Case MsgBox("Deseja utilizar o novo form de configurações?", MsgBoxStyle.Question + MsgBoxStyle.YesNo)
                     Case MsgBoxResult.Yes
-                        objForm = New frmConfig
+                        objForm = New frmConfiguracoes
                     Case Else
                         objForm = New frmConfiguracoes
                 End Select
@@ -244,7 +244,7 @@ Partial Public Class frmPrincipal
 
     Private Sub MenuCadastrosFaturasJuros_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuCadastrosFaturasJuros.Click
         If getEstadoConexao() = 1 Then
-            Dim objForm As New frmCadastroFaturasJurosV2
+            Dim objForm As New frmCadastroFaturasJuros
             objForm.Show(Me)
         Else
             MsgBox("Não conectado...", MsgBoxStyle.Exclamation)

@@ -306,7 +306,7 @@ Partial Public Class frmPrincipal
 
         If getEstadoConexao() = EnumConnectionStatus.conectado Then
 
-            Dim frmProcRet As New frmBoletosProcessarArqRetornoExterno
+            Dim frmProcRet As New frmBoletosProcessarArquivoRetornoExterno
 
             frmProcRet.Show(Me)
 

@@ -111,6 +111,48 @@ Module modDatabase
     End Function
 
     ''' <summary>
+    ''' Como Consultar e Executar, com os valores passados como parâmetros (um "?" no SQL para cada valor).
+    ''' </summary>
+    Public Function ConsultarParametros(ByVal sql As String, ByRef rs As ADODB.Recordset, ByVal ParamArray valores() As Object) As String
+        Try
+            rs.Open(CriarComandoParametros(sql, valores))
+            Return IIf(rs.RecordCount > 0, "", "-1")
+        Catch ex As Exception
+            Return FormatErrorMessage(ex.Message)
+        End Try
+    End Function
+
+    Public Function ExecutarParametros(ByVal sql As String, ByVal ParamArray valores() As Object) As String
+        Try
+            CriarComandoParametros(sql, valores).Execute()
+            Return ""
+        Catch ex As Exception
+            Return FormatErrorMessage(ex.Message)
+        End Try
+    End Function
+
+    Private Function CriarComandoParametros(ByVal sql As String, ByVal valores() As Object) As ADODB.Command
+        Dim cmd As New ADODB.Command
+        cmd.ActiveConnection = dbConnection
+        cmd.CommandType = ADODB.CommandTypeEnum.adCmdText
+        cmd.CommandText = sql
+        For Each valor As Object In valores
+            Dim tipo As ADODB.DataTypeEnum = ADODB.DataTypeEnum.adVarChar
+            If TypeOf valor Is Date Then
+                tipo = ADODB.DataTypeEnum.adDate
+            ElseIf TypeOf valor Is Integer OrElse TypeOf valor Is Long OrElse TypeOf valor Is Short Then
+                tipo = ADODB.DataTypeEnum.adInteger
+            ElseIf TypeOf valor Is Double OrElse TypeOf valor Is Decimal OrElse TypeOf valor Is Single Then
+                tipo = ADODB.DataTypeEnum.adDouble
+            ElseIf TypeOf valor Is Byte() Then
+                tipo = ADODB.DataTypeEnum.adLongVarBinary
+            End If
+            cmd.Parameters.Append(cmd.CreateParameter("", tipo, ADODB.ParameterDirectionEnum.adParamInput, 0, valor))
+        Next
+        Return cmd
+    End Function
+
+    ''' <summary>
     ''' Drops every bracketed segment along with its brackets, so "[a][b] Falha" becomes " Falha".
     ''' An unclosed "[" drops the rest of the message.
     ''' </summary>

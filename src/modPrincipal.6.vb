@@ -640,7 +640,7 @@ CustomError:
     ''' <param name="pTextBox">A textBox que está recebendo o conteúdo</param>
     ''' <param name="pNegativo">Indica ao sistema com valores Negativos serão aceitos</param>
     ''' <remarks></remarks>
-    Public Sub SomenteInteger(ByRef pKeyAscii As Char, ByRef pTextBox As TextBox, pNegativo As Boolean)
+    Public Sub SomenteInteger(ByRef pKeyAscii As Char, ByRef pTextBox As TextBox, Optional pNegativo As Boolean = False)
 
         ' O teste abaixo se assegura de que o usuário
         ' digitará no campo somente números.

@@ -1,8 +1,7 @@
 Module modValidaIe
 
 #Region "Pinvoke"
-	Public Declare Function ConsisteInscricaoEstadual Lib "DllInscE32" _
-		(ByVal sIE As String, ByVal sUF As String) As Integer
+	' ConsisteInscricaoEstadual comes from the stand-in of DllInscE32 (stubs/DllInscE32.vb).
 #End Region
 	''' <summary>
 	''' Keep this member order, because the values 0 to 3 are compared with the library's integer

@@ -1,0 +1,7 @@
+''' <summary>
+''' O menu principal do sistema.
+''' </summary>
+Public Class MenuStripEx
+    Inherits MenuStrip
+
+End Class

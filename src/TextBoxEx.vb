@@ -1,0 +1,7 @@
+''' <summary>
+''' A caixa de texto das telas de cadastro.
+''' </summary>
+Public Class TextBoxEx
+    Inherits TextBox
+
+End Class

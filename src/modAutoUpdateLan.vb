@@ -1,0 +1,6 @@
+Module modAutoUpdateLan
+
+    Public Sub CheckUpdate()
+    End Sub
+
+End Module
