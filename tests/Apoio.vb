@@ -16,6 +16,14 @@ Public Module Apoio
     Private ReadOnly PastaBanco As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "src", "Database")
     Private ReadOnly ConexaoTeste As String = "Server=127.0.0.1;Port=3316;User=fatt;Password=fatt;CharacterSet=utf8mb4;AllowUserVariables=True;ConvertZeroDateTime=True"
 
+    Sub New()
+        ' No Mono, uma exceção sem tratamento no laço de mensagens fecha todas as janelas
+        ' (Application.Exit). As de uma janela já descartada por um teste anterior não contam.
+        AddHandler Application.ThreadException, Sub(s, e)
+                                                    If TypeOf e.Exception IsNot ObjectDisposedException Then Throw e.Exception
+                                                End Sub
+    End Sub
+
     ''' <summary>
     ''' Recria o esquema de prefixo e o banco da empresa a partir de src/Database, conecta o programa
     ''' ao banco da empresa e preenche as variáveis globais como o login, com o usuário 1.
