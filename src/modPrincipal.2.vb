@@ -84,6 +84,7 @@ Partial Module modPrincipal
             oReportDocument.Load(My.Application.Info.DirectoryPath & "\Report\" & ArquivoRelatorio)
         Catch ex As Exception
             MsgBox("Não foi possível localizar o arquivo `" & ArquivoRelatorio & "`!", MsgBoxStyle.Critical)
+            Return
         End Try
 
         oReportDocument.SetDataSource(rsBoleto)

@@ -1,5 +1,5 @@
 -- Semente mínima do banco de uma empresa (ex. `fatt_demo`): a empresa e os
--- parâmetros que o início do programa lê sem valor padrão.
+-- parâmetros que o início do programa lê sem valor padrão e o leiaute do boleto.
 -- id_empresa 1 não está na lista de ids fixos de frmPrincipal_Load.
 INSERT IGNORE INTO `empresa` (`id_empresa`, `razao_social`, `cnpj`, `endereco`, `numero`, `complemento`, `bairro`, `cep`, `cidade`, `uf`, `cod_cidade`, `fone`, `fax`, `inscricao_estadual`, `inscricao_municipal`) VALUES
   (1, 'Empresa Demonstração Transmissora S.A.', '12.345.678/0001-95', 'Avenida Central', '1000', 'Sala 101', 'Centro', '74000-000', 'Goiânia', 'GO', 5208707, '(62) 3000-0000', '', '', '');
@@ -12,4 +12,5 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
   ('sistema.cadastroUnicoClientesContatos', 'Boolean', 'False', 'False', 'Clientes e contatos no esquema de prefixo.', 0),
   ('sistema.backup.backupAutomatico', 'Boolean', 'False', 'False', 'Backup diário automático ao entrar.', 0),
   ('autoUpdate.rede.checarAoIniciar', 'Boolean', 'False', 'True', 'Indica se o sistema deve verificar atualizações na rede ao iniciar.', 0),
-  ('autoUpdate.internet.checarAoIniciar', 'Boolean', 'False', 'True', 'Indica se o sistema deve verificar atualizações na Internet ao iniciar.', 0);
+  ('autoUpdate.internet.checarAoIniciar', 'Boolean', 'False', 'True', 'Indica se o sistema deve verificar atualizações na Internet ao iniciar.', 0),
+  ('boleto.arquivoRpt', 'String', 'boleto.rpt', 'boleto.rpt', 'Leiaute do boleto na pasta Report do programa (o código não tem valor padrão).', 0);
