@@ -192,8 +192,16 @@ Module modDatabase
                 ' Clearing first keeps the columns of an earlier query from staying beside the new
                 ' ones.
                 pDataGridView.Columns.Clear()
-                ' Copies the ADO recordset rows into the "Tabela" table of the DataSet.
-                da.Fill(ds, rs, "Tabela")
+                ' Copies the ADO recordset rows into the "Tabela" table of the DataSet, one column per
+                ' field (OleDbDataAdapter.Fill from a recordset is not implemented on Mono).
+                Dim dt As DataTable = ds.Tables.Add("Tabela")
+                For i As Integer = 0 To rs.Fields.Count - 1
+                    dt.Columns.Add(rs.Fields(i).Name, GetType(Object))
+                Next
+                Do Until rs.EOF
+                    dt.Rows.Add(Enumerable.Range(0, rs.Fields.Count).Select(Function(i) rs.Fields(i).Value).ToArray())
+                    rs.MoveNext()
+                Loop
                 pDataGridView.DataSource = ds
                 pDataGridView.DataMember = "Tabela"
             End If
