@@ -112,15 +112,9 @@ Public Module Apoio
 
     ''' <summary>Fecha as janelas que a ação deixou abertas.</summary>
     Public Sub FecharJanelas()
-        ' Esconde e deixa o Mono tratar os avisos do X antes do Dispose: o aviso que chega para uma
-        ' janela já descartada (as que mudam ShowInTaskbar no Load) quebra o teste seguinte.
-        Dim janelas As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
-        janelas.ForEach(Sub(janela) janela.Hide())
-        For i As Integer = 1 To 5
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
+        For Each janela As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            janela.Dispose()
         Next
-        janelas.ForEach(Sub(janela) janela.Dispose())
     End Sub
 
 End Module
