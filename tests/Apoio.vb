@@ -104,9 +104,13 @@ Public Module Apoio
 
     ''' <summary>Fecha as janelas que a ação deixou abertas.</summary>
     Public Sub FecharJanelas()
-        For Each janela As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            janela.Dispose()
-        Next
+        Dim janelas = Application.OpenForms.Cast(Of Form)().ToList()
+        janelas.ForEach(Sub(j) j.Hide())
+        Dim fim As Date = Now.AddMilliseconds(200)
+        While Now < fim
+            Application.DoEvents()
+        End While
+        janelas.ForEach(Sub(j) j.Dispose())
     End Sub
 
 End Module
