@@ -4,6 +4,7 @@ set -e
 cd "$(dirname "$0")/.."
 bash scripts/instalar.sh
 bash db/setup.sh
+bash scripts/correio.sh
 dotnet build src/FatTransmissoNET.vbproj -v q -nologo
 if [ -z "$DISPLAY" ]; then
   export DISPLAY=:99

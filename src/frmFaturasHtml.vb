@@ -424,7 +424,7 @@ Public Class frmFaturasHtml
                 myMail.From = New MailAddress(rs!email_remetente.Value.ToString, rs!nome_remetente.Value.ToString)
 
                 ' Utiliza as credenciais definidas para acessar o servidor SMTP
-                MySmtpClient.UseDefaultCredentials = True
+                MySmtpClient.UseDefaultCredentials = False ' As credenciais abaixo valem; o Mono não aceita True.
                 MySmtpClient.Credentials = MyCredentials
 
                 ' Limpa o log
@@ -547,7 +547,7 @@ Public Class frmFaturasHtml
                     myMail.From = New MailAddress(rs!email_remetente.Value.ToString, rs!nome_remetente.Value.ToString)
 
                     ' Utiliza as credenciais definidas para acessar o servidor SMTP
-                    MySmtpClient.UseDefaultCredentials = True
+                    MySmtpClient.UseDefaultCredentials = False ' As credenciais abaixo valem; o Mono não aceita True.
                     MySmtpClient.Credentials = MyCredentials
 
                     ' Limpa o log
@@ -863,7 +863,7 @@ Public Class frmFaturasHtml
             ' Clearing here drops the previous invoice's attachments from the shared message
             ' before this invoice's files are added.
             myMail.Attachments.Clear()
-            myMail.Attachments.Add(New Attachment(myAnexo, pIdCliente & Replace(pPeriodo, "/", "") & Format(pIdFatura, "000000") & ".html", Nothing))
+            myMail.Attachments.Add(New Attachment(myAnexo, pIdCliente & Replace(pPeriodo, "/", "") & Format(pIdFatura, "000000") & ".html", "text/html"))
         End If
         ' ANEXAR AQUI A FATURA EM HTML (FIM)
 
@@ -875,7 +875,7 @@ Public Class frmFaturasHtml
             ' the HTML name plus the parcel digit, e.g. "1234032024000042" + "1" + ".pdf".
             For idBoleto = 1 To 3
                 myAnexo = GetBoletoStream(pIdFatura, idBoleto, 1)
-                If Not myAnexo Is Nothing Then myMail.Attachments.Add(New Attachment(myAnexo, pIdCliente & Replace(pPeriodo, "/", "") & Format(pIdFatura, "000000") & idBoleto & ".pdf", Nothing))
+                If Not myAnexo Is Nothing Then myMail.Attachments.Add(New Attachment(myAnexo, pIdCliente & Replace(pPeriodo, "/", "") & Format(pIdFatura, "000000") & idBoleto & ".pdf", "application/pdf"))
             Next
         End If
         ' ANEXAR AQUI O(S) BOLETO(S) (FIM)

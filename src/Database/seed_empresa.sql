@@ -13,3 +13,42 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
   ('sistema.backup.backupAutomatico', 'Boolean', 'False', 'False', 'Backup diário automático ao entrar.', 0),
   ('autoUpdate.rede.checarAoIniciar', 'Boolean', 'False', 'True', 'Indica se o sistema deve verificar atualizações na rede ao iniciar.', 0),
   ('autoUpdate.internet.checarAoIniciar', 'Boolean', 'False', 'True', 'Indica se o sistema deve verificar atualizações na Internet ao iniciar.', 0);
+
+-- Parâmetros que as faturas em HTML, o envio e a exportação leem sem valor padrão
+-- (um valor vazio lido como booleano cai em erro).
+INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES
+  ('sistema.email.embedLogoEmpresa', 'Boolean', 'False', 'False', 'Embute o logotipo na fatura em HTML.', 0),
+  ('boleto.criarLinkFaturas', 'Boolean', 'False', 'False', 'Cria nas faturas os links para os boletos.', 0),
+  ('sistema.email.anexarBoletos', 'Boolean', 'False', 'False', 'Anexa os boletos ao e-mail da fatura.', 0),
+  ('fatura.gerarFaturaTxt', 'Boolean', 'True', 'True', 'Gera o FATURAS.TXT nas pastas de exportação.', 0),
+  ('sistema.nfe.ativa', 'Boolean', 'False', 'False', 'Ativa a NF-e.', 0),
+  ('sistema.nfe.gerarNfeTxt', 'Boolean', 'False', 'False', 'Gera o NFE.TXT nas pastas do repositório de NF-e.', 0);
+
+-- Conta de envio: o receptor SMTP local que scripts/correio.sh sobe (sem autenticação nem SSL).
+INSERT IGNORE INTO `contas_email` (`id`, `nome_remetente`, `email_remetente`, `smtp_host`, `smtp_port`, `smtp_user`, `smtp_pass`, `enable_ssl`, `conta_padrao`) VALUES
+  (1, 'Faturamento', 'faturamento@localhost', '127.0.0.1', 2525, '', '', 0, 1);
+
+-- Modelo da fatura em HTML que GetFaturaHtml preenche (parcelas 1 a 3, total, histórico;
+-- sem os dados de pagamento, que ficariam como marcador quando não há linhas configuradas).
+INSERT IGNORE INTO `modelo_fatura_html` (`modelo`, `conteudo`) VALUES ('fatura_end_entrega',
+'<html><head><meta charset="utf-8"><title>Fatura [CABECALHO.COD_FATURA, ''000000'']</title></head><body>
+<table width="700" border="1" cellpadding="4" cellspacing="0">
+<tr><td><img src="[SISTEMA.EMPRESA_LOGO_WEB]" alt=""> <b>[EMPRESA.RAZAO_SOCIAL]</b><br>
+[EMPRESA.ENDERECO], [EMPRESA.NUMERO] [EMPRESA.COMPLEMENTO] - [EMPRESA.BAIRRO] - [EMPRESA.CIDADE]/[EMPRESA.UF] - CEP [EMPRESA.CEP]<br>
+Fone [EMPRESA.TELEFONE] Fax [EMPRESA.FAX] - CNPJ [EMPRESA.CNPJ] - IE [EMPRESA.IE] - IM [EMPRESA.IM]</td></tr>
+<tr><td align="center"><b>[FATURA.TITULO]</b><br>
+Fatura [CABECALHO.COD_FATURA, ''000000''] - Competência [CABECALHO.MESANO] - Emissão [CABECALHO.DAT_EMISSAO]</td></tr>
+<tr><td>Cliente: [CABECALHO.COD_CLIENTE] - <b>[CABECALHO.NOM_CLIENTE]</b> - CNPJ [CABECALHO.CNPJ_CLIENTE] - IE [CABECALHO.IE_CLIENTE]<br>
+[CABECALHO.END_FATURA], [CABECALHO.NUM_FATURA] [CABECALHO.COM_FATURA] - [CABECALHO.BAI_FATURA] - [CABECALHO.CID_FATURA]/[CABECALHO.UF_FATURA] - CEP [CABECALHO.CEP_FATURA]</td></tr>
+<tr><td>Entrega: [CABECALHO.NOM_CONTATO]<br>
+[CABECALHO.END_CONTATO], [CABECALHO.NUMERO] [CABECALHO.COMPLEMENTO] - [CABECALHO.BAI_CONTATO] - [CABECALHO.CID_CONTATO]/[CABECALHO.UF_CONTATO] - CEP [CABECALHO.CEP_CONTATO]</td></tr>
+<tr><td><table width="100%" border="1" cellpadding="2" cellspacing="0">
+<tr><th>Parcela</th><th>Vencimento</th><th>Valor (R$)</th></tr>
+<tr><td>[ITENS.SEQ_FATURA1]</td><td>[ITENS.DAT_VENCTO1]</td><td align="right">[ITENS.VLR_FATURA1]</td></tr>
+<tr><td>[ITENS.SEQ_FATURA2]</td><td>[ITENS.DAT_VENCTO2]</td><td align="right">[ITENS.VLR_FATURA2]</td></tr>
+<tr><td>[ITENS.SEQ_FATURA3]</td><td>[ITENS.DAT_VENCTO3]</td><td align="right">[ITENS.VLR_FATURA3]</td></tr>
+<tr><td colspan="2"><b>Total</b></td><td align="right"><b>[SISTEMA.TOTAL_FATURA]</b></td></tr>
+</table>Valor por extenso: [SISTEMA.VALOR_EXTENSO]</td></tr>
+[TABLE_NOTA_FISCAL_ELETRONICA]
+<tr><td><b>Histórico</b><br>[SISTEMA.MENSAGEM_HISTORICO_FATURAMENTO]</td></tr>
+</table></body></html>');
