@@ -110,12 +110,13 @@ Public Class RelatoriosTests
     <Fact>
     Public Sub BoletoImpressoEmPdf()
         PrepararBanco()
-        ExecutarSql("INSERT INTO configuracoes (nome, tipo, valor) VALUES ('boleto.ativo', 'Boolean', 'True'), ('boleto.instrucao', 'String', 'Não receber após o vencimento'), ('fatura.urlLogotipo', 'String', '/etc/hostname'), ('sistema.email.embedLogoEmpresa', 'Boolean', 'False')")
+        ExecutarSql("INSERT INTO configuracoes (nome, tipo, valor) VALUES ('boleto.ativo', 'Boolean', 'True'), ('boleto.instrucao', 'String', 'Não receber após o vencimento'), ('fatura.urlLogotipo', 'String', '/etc/hostname')")
         ExecutarSql("INSERT INTO concessoes (id, contrato) VALUES (1, 'CT-0001')")
         ExecutarSql("INSERT INTO clientes (codigo_ons, razao_social) VALUES (10, 'Alfa')")
-        ExecutarSql("INSERT INTO clientes_contatos (id_cliente, id_contato) VALUES (10, 1)")
-        ExecutarSql("INSERT INTO faturas (id_fatura, id_concessao, codigo_ons, mes_fatura, ano_fatura) VALUES (7, 1, 10, 3, 2024)")
-        ExecutarSql("INSERT INTO faturas_det (id_fatura, id_parcela, nosso_numero) VALUES (7, 1, '000123')")
+        ExecutarSql("INSERT INTO contatos (id, nome) VALUES (1, 'Contato')")
+        ExecutarSql("INSERT INTO clientes_contatos (id_cliente, id_contato, tipo) VALUES (10, 1, 'DOC')")
+        ExecutarSql("INSERT INTO faturas (id_fatura, id_concessao, codigo_ons, mes_fatura, ano_fatura, data_emissao) VALUES (7, 1, 10, 3, 2024, '2024-03-01')")
+        ExecutarSql("INSERT INTO faturas_det (id_fatura, id_parcela, nosso_numero, data_vencimento) VALUES (7, 1, '000123', '2024-04-15')")
         ExecutarSql("INSERT INTO boletos (id_fatura, id_parcela, linha_digitavel) VALUES (7, 1, '34191.79001')")
         Dim frm As New frmFaturasHtml
         frm.Show()
