@@ -53,3 +53,14 @@ Fatura [CABECALHO.COD_FATURA, ''000000''] - Competência [CABECALHO.MESANO] - Em
 [TABLE_NOTA_FISCAL_ELETRONICA]
 <tr><td><b>Histórico</b><br>[SISTEMA.MENSAGEM_HISTORICO_FATURAMENTO]</td></tr>
 </table></body></html>');
+
+-- Baixa de parcelas (BaixarParcela) lê estes parâmetros sem valor padrão (Número Real, vírgula
+-- decimal como a cultura pt-BR grava): a diferença paga a menor a partir da qual lança uma nova
+-- sub-parcela e as alíquotas de retenção (IRRF da alíquota de cliente 5,85 e da diferenciada).
+INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES
+  ('fatura.toleranciaArredondamento', 'Número Real', '0,05', '0,05', 'Diferença paga a menor a partir da qual a baixa lança uma nova sub-parcela.', 0),
+  ('aliquota.retencao.cofins', 'Número Real', '3', '3', 'Alíquota de retenção de COFINS (%).', 0),
+  ('aliquota.retencao.csll', 'Número Real', '1', '1', 'Alíquota de retenção de CSLL (%).', 0),
+  ('aliquota.retencao.pis', 'Número Real', '0,65', '0,65', 'Alíquota de retenção de PIS (%).', 0),
+  ('aliquota.retencao.irrf', 'Número Real', '1,2', '1,2', 'Alíquota de retenção de IRRF (%).', 0),
+  ('aliquota.retencao.irrfDif', 'Número Real', '4,8', '4,8', 'Alíquota diferenciada de retenção de IRRF (%).', 0);
