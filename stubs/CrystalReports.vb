@@ -29,24 +29,34 @@ Namespace CrystalDecisions.CrystalReports.Engine
             strArquivo = filename
         End Sub
 
-        ' The rows are read at once (as the runtime copies its data source); the recordset is left
-        ' on its first row.
+        ' The rows are read at once (as the runtime copies its data source): an ADO recordset, left on
+        ' its first row, or the first table of a DataSet.
         Public Sub SetDataSource(dataSource As Object)
             lstLinhas.Clear()
+            Dim ds As DataSet = TryCast(dataSource, DataSet)
+            If ds IsNot Nothing Then
+                For Each linha As DataRow In ds.Tables(0).Rows
+                    lstLinhas.Add(String.Join(" | ", linha.ItemArray.Select(AddressOf Valor)))
+                Next
+                Return
+            End If
             Dim rs As ADODB.Recordset = TryCast(dataSource, ADODB.Recordset)
             If rs Is Nothing OrElse rs.State <> 1 OrElse rs.RecordCount = 0 Then Return
             rs.MoveFirst()
             Do While Not rs.EOF
                 Dim strValores As New List(Of String)
                 For i As Integer = 0 To rs.Fields.Count - 1
-                    Dim objValor As Object = rs.Fields(i).Value
-                    strValores.Add(If(TypeOf objValor Is Byte(), "<" & DirectCast(objValor, Byte()).Length & " bytes>", Convert.ToString(objValor)))
+                    strValores.Add(Valor(rs.Fields(i).Value))
                 Next
                 lstLinhas.Add(String.Join(" | ", strValores))
                 rs.MoveNext()
             Loop
             rs.MoveFirst()
         End Sub
+
+        Private Shared Function Valor(objValor As Object) As String
+            Return If(TypeOf objValor Is Byte(), "<" & DirectCast(objValor, Byte()).Length & " bytes>", Convert.ToString(objValor))
+        End Function
 
         Public Sub SetParameterValue(name As String, val As Object)
             dicParametros(name) = val

@@ -134,4 +134,20 @@ Public Class RelatoriosTests
         Assert.Equal({"Não foi possível localizar o arquivo `bancobrasil.rpt`!"}, ResponderMensagens(Sub() modPrincipal.ExportaBoletoPdf(7, 1, 1, strPasta)))
     End Sub
 
+    <Fact>
+    Public Sub EspelhoDasFaturasDaCompetencia()
+        PrepararBanco()
+        ExecutarSql("INSERT INTO concessoes (id, contrato) VALUES (1, 'CT-0001')")
+        ExecutarSql("INSERT INTO clientes (codigo_ons, sigla, razao_social) VALUES (10, 'ALF', 'Alfa')")
+        ExecutarSql("INSERT INTO faturas (id_fatura, id_concessao, codigo_ons, tipo_fatura, mes_fatura, ano_fatura, valor_total) VALUES (1, 1, 10, 'avc', 3, 2024, 300), (2, 1, 10, 'avc', 2, 2024, 50)")
+        ExecutarSql("INSERT INTO faturas_det (id_fatura, id_parcela, valor_parcela, valor_pago, data_vencimento) VALUES (1, 1, 100, 100, '2024-04-15'), (1, 2, 200, 0, '2024-05-15'), (2, 1, 50, 0, '2024-03-15')")
+        Dim frm As New frmRelatorioEspelhoFaturas
+        frm.Show(New Form)
+        frm.dtpCompetencia.Value = #3/1/2024#
+        Assert.Empty(ResponderMensagens(Sub() frm.btVisualizar.PerformClick()))
+        Dim strTexto As String = RelatorioAberto()
+        Assert.StartsWith("relatorioEspelhoFaturas.rpt" & vbCrLf & "[relatorioCabecalhoRetrato.rpt]", strTexto)
+        Assert.Matches("\| 1 \|  \| 3 \| 2024 \| 300 \| 1 \| 100 \| 15/04/2024.* \| Sim \| avc \| CT-0001\r\n.*\| 1 \|  \| 3 \| 2024 \| 300 \| 2 \| 200 \| 15/05/2024.* \| Não \| avc \| CT-0001\r\n$", strTexto)
+    End Sub
+
 End Class
