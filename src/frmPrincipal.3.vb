@@ -378,6 +378,12 @@ Partial Public Class frmPrincipal
         End If
     End Sub
 
+    Private Sub MenuFerramentasBancoDadosParametrosConexao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFerramentasBancoDadosParametrosConexao.Click
+        ' Só o registro: não depende da conexão. Os novos parâmetros valem no próximo login.
+        Dim objForm As New frmMySqlConfig
+        objForm.Show(Me)
+    End Sub
+
     Private Sub MenuManutencaoAtualizarTabelaConfiguracao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuManutencaoAtualizarTabelaConfiguracao.Click
         If getEstadoConexao() = 1 Then
             Dim objForm As New frmManutencaoParametrosConfiguracao
