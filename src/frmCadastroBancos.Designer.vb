@@ -362,7 +362,9 @@ Partial Class frmCadastroBancos
         Me.KeyPreview = true
         Me.MaximizeBox = false
         Me.Name = "frmCadastroBancos"
-        Me.ShowInTaskbar = false
+        ' True, como o Load o deixa sem a configuração sistema.forms.showInTaskbar: mudar o valor com a
+        ' janela já criada recria a janela, e no Mono o fechamento do formulário derruba o programa.
+        Me.ShowInTaskbar = True
         Me.Text = "Cadastro de Contas Bancárias"
         Me.GroupBox1.ResumeLayout(false)
         Me.GroupBox1.PerformLayout

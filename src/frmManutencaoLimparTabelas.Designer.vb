@@ -215,7 +215,9 @@ Partial Class frmManutencaoLimparTabelas
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
         Me.Name = "frmManutencaoLimparTabelas"
-        Me.ShowInTaskbar = False
+        ' True, como o Load o deixa sem a configuração sistema.forms.showInTaskbar: mudar o valor com a
+        ' janela já criada recria a janela, e no Mono o fechamento do formulário derruba o programa.
+        Me.ShowInTaskbar = True
         Me.Text = "Limpar e Otimizar Tabelas"
         Me.gbTabelas.ResumeLayout(False)
         Me.gbTabelas.PerformLayout()

@@ -193,7 +193,9 @@ Partial Class frmMySqlBackUp
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmMySqlBackUp"
-        Me.ShowInTaskbar = False
+        ' True, como o Load o deixa sem a configuração sistema.forms.showInTaskbar: mudar o valor com a
+        ' janela já criada recria a janela, e no Mono o fechamento do formulário derruba o programa.
+        Me.ShowInTaskbar = True
         Me.Text = "Back-Up do Bando de Dados"
         Me.GroupBox1.ResumeLayout(False)
         Me.GroupBox1.PerformLayout()

@@ -61,9 +61,9 @@ Public Class frmMySqlConfig
                 Dim key As Microsoft.Win32.RegistryKey
                 ' The profile list and its details live in separate keys. Each of the six deletes
                 ' throws if its value is missing.
-                key = My.Computer.Registry.CurrentUser.OpenSubKey(keyValueV2 + "conexoes\", True)
+                key = My.Computer.Registry.CurrentUser.OpenSubKey(keyValueV2 + "conexoes", True)
                 key.DeleteValue(CStr(cmbConexoes.SelectedItem))
-                key = My.Computer.Registry.CurrentUser.OpenSubKey(keyValueV2 + "conexoes\detalhes\", True)
+                key = My.Computer.Registry.CurrentUser.OpenSubKey(keyValueV2 + "conexoes\detalhes", True)
                 key.DeleteValue(CStr(cmbConexoes.SelectedItem) & ";Host")
                 key.DeleteValue(CStr(cmbConexoes.SelectedItem) & ";User")
                 key.DeleteValue(CStr(cmbConexoes.SelectedItem) & ";Pass")
@@ -199,9 +199,9 @@ Public Class frmMySqlConfig
         Dim key As Microsoft.Win32.RegistryKey
         ' DeleteValue(name) throws when the value is absent, so the list entry and all five detail
         ' values must exist under the old name.
-        key = My.Computer.Registry.CurrentUser.OpenSubKey(keyValueV2 + "conexoes\", True)
+        key = My.Computer.Registry.CurrentUser.OpenSubKey(keyValueV2 + "conexoes", True)
         key.DeleteValue(pNomeAnterior)
-        key = My.Computer.Registry.CurrentUser.OpenSubKey(keyValueV2 + "conexoes\detalhes\", True)
+        key = My.Computer.Registry.CurrentUser.OpenSubKey(keyValueV2 + "conexoes\detalhes", True)
         key.DeleteValue(pNomeAnterior & ";Host")
         key.DeleteValue(pNomeAnterior & ";User")
         key.DeleteValue(pNomeAnterior & ";Pass")
