@@ -363,7 +363,7 @@ Partial Class frmCadastroBancos
         Me.MaximizeBox = false
         Me.Name = "frmCadastroBancos"
         ' True, como o Load o deixa sem a configuração sistema.forms.showInTaskbar: mudar o valor com a
-        ' janela já criada recria a janela, e no Mono o fechamento do formulário derruba o programa.
+        ' janela já criada recria a janela, e no Mono a janela recriada fica na tela depois de fechada.
         Me.ShowInTaskbar = True
         Me.Text = "Cadastro de Contas Bancárias"
         Me.GroupBox1.ResumeLayout(false)

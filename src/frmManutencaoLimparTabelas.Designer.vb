@@ -216,7 +216,7 @@ Partial Class frmManutencaoLimparTabelas
         Me.MaximizeBox = False
         Me.Name = "frmManutencaoLimparTabelas"
         ' True, como o Load o deixa sem a configuração sistema.forms.showInTaskbar: mudar o valor com a
-        ' janela já criada recria a janela, e no Mono o fechamento do formulário derruba o programa.
+        ' janela já criada recria a janela, e no Mono a janela recriada fica na tela depois de fechada.
         Me.ShowInTaskbar = True
         Me.Text = "Limpar e Otimizar Tabelas"
         Me.gbTabelas.ResumeLayout(False)

@@ -194,7 +194,7 @@ Partial Class frmMySqlBackUp
         Me.MinimizeBox = False
         Me.Name = "frmMySqlBackUp"
         ' True, como o Load o deixa sem a configuração sistema.forms.showInTaskbar: mudar o valor com a
-        ' janela já criada recria a janela, e no Mono o fechamento do formulário derruba o programa.
+        ' janela já criada recria a janela, e no Mono a janela recriada fica na tela depois de fechada.
         Me.ShowInTaskbar = True
         Me.Text = "Back-Up do Bando de Dados"
         Me.GroupBox1.ResumeLayout(False)
