@@ -82,4 +82,13 @@ Public Class IntegracaoTests
         FecharJanelas()
     End Sub
 
+    <Fact>
+    Public Sub FecharAJanelaPrincipalRegistraASaida()
+        PrepararBanco()
+        Dim frm As New frmPrincipal
+        ResponderMensagens(Sub() frm.Show())
+        frm.Close()
+        Assert.Equal({"Entrou no sistema.", "Saiu do sistema."}, ConsultarTabela("SELECT descricao FROM rastreamento WHERE login_usuario = 'usuario'").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+    End Sub
+
 End Class
