@@ -53,3 +53,15 @@ Fatura [CABECALHO.COD_FATURA, ''000000''] - Competência [CABECALHO.MESANO] - Em
 [TABLE_NOTA_FISCAL_ELETRONICA]
 <tr><td><b>Histórico</b><br>[SISTEMA.MENSAGEM_HISTORICO_FATURAMENTO]</td></tr>
 </table></body></html>');
+
+-- Arquivo texto da NF-e para o emissor: parâmetros lidos sem valor padrão (subversão e
+-- informarCodBarras vazios caem em erro; sem versão o arquivo sai sem os registros B e I).
+-- natOp.v4.00 completa o registro B entre cUF e série (|cNF|natOp|mod|).
+INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES
+  ('sistema.nfe.versao', 'String', '4.00', '4.00', 'Versão do leiaute da NF-e.', 0),
+  ('sistema.nfe.versaoEmissor', 'String', '4.01', '4.01', 'Versão do emissor de NF-e.', 0),
+  ('sistema.nfe.subversao', 'Número Real', '1,35', '1,35', 'Subversão do emissor de NF-e.', 0),
+  ('sistema.nfe.natOp.v4.00', 'String', '||Outras saidas|55|', '||Outras saidas|55|', 'Campos cNF, natOp e mod do registro B.', 0),
+  ('sistema.nfe.regimeTributario', 'String', '3', '3', 'CRT do emitente.', 0),
+  ('sistema.nfe.tipoPagamento', 'String', '15', '15', 'Meio de pagamento (15 = boleto).', 0),
+  ('sistema.nfe.informarCodBarras', 'Boolean', 'False', 'False', 'Informa o código de barras do boleto no registro I.', 0);
