@@ -93,8 +93,8 @@ Public Class NFeTests
         Assert.Equal({"Arquivo exportado com sucesso!"}, ResponderMensagens(Sub() frm.btExportar.PerformClick()))
         Assert.Equal(7, ConsultarValor("SELECT id_nfe FROM faturas WHERE id_fatura = 7"))
         Dim strTexto As String = File.ReadAllText(Directory.GetFiles(strPasta).Single())
-        Assert.StartsWith("NOTAFISCAL|1|" & vbCrLf & "A|4.00|NFe|" & vbCrLf & "B|", strTexto)
-        Assert.Contains("|55|0|7|2024-04-01T00:00:00-03:00|", strTexto)
+        Assert.StartsWith("NOTAFISCAL|1|" & vbCrLf & "A|4.00|NFe|" & vbCrLf & "B|52||Outras saidas|55|0|7|2024-04-01T00:00:00-03:00|", strTexto)
+        Assert.Contains("|1|1|5208707|", strTexto)
         Assert.Contains("E02|11222333000181|", strTexto)
         Assert.Contains("Y07|001|2024-04-15|1500.25|", strTexto)
         ' A pasta fica lembrada para a próxima vez.

@@ -65,3 +65,6 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
   ('sistema.nfe.regimeTributario', 'String', '3', '3', 'CRT do emitente.', 0),
   ('sistema.nfe.tipoPagamento', 'String', '15', '15', 'Meio de pagamento (15 = boleto).', 0),
   ('sistema.nfe.informarCodBarras', 'Boolean', 'False', 'False', 'Informa o código de barras do boleto no registro I.', 0);
+
+-- O município da empresa: o registro B procura nesta tabela os códigos da UF e do município.
+INSERT IGNORE INTO `cod_uf_municipio` (`cod_municipio`, `nome_municipio`, `uf`, `cod_uf`) VALUES (5208707, 'Goiânia', 'GO', 52);
