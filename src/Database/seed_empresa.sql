@@ -64,3 +64,18 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
   ('aliquota.retencao.pis', 'Número Real', '0,65', '0,65', 'Alíquota de retenção de PIS (%).', 0),
   ('aliquota.retencao.irrf', 'Número Real', '1,2', '1,2', 'Alíquota de retenção de IRRF (%).', 0),
   ('aliquota.retencao.irrfDif', 'Número Real', '4,8', '4,8', 'Alíquota diferenciada de retenção de IRRF (%).', 0);
+
+-- Arquivo texto da NF-e para o emissor: parâmetros lidos sem valor padrão (subversão e
+-- informarCodBarras vazios caem em erro; sem versão o arquivo sai sem os registros B e I).
+-- natOp.v4.00 completa o registro B entre cUF e série (|cNF|natOp|mod|).
+INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES
+  ('sistema.nfe.versao', 'String', '4.00', '4.00', 'Versão do leiaute da NF-e.', 0),
+  ('sistema.nfe.versaoEmissor', 'String', '4.01', '4.01', 'Versão do emissor de NF-e.', 0),
+  ('sistema.nfe.subversao', 'Número Real', '1,35', '1,35', 'Subversão do emissor de NF-e.', 0),
+  ('sistema.nfe.natOp.v4.00', 'String', '||Outras saidas|55|', '||Outras saidas|55|', 'Campos cNF, natOp e mod do registro B.', 0),
+  ('sistema.nfe.regimeTributario', 'String', '3', '3', 'CRT do emitente.', 0),
+  ('sistema.nfe.tipoPagamento', 'String', '15', '15', 'Meio de pagamento (15 = boleto).', 0),
+  ('sistema.nfe.informarCodBarras', 'Boolean', 'False', 'False', 'Informa o código de barras do boleto no registro I.', 0);
+
+-- O município da empresa: o registro B procura nesta tabela os códigos da UF e do município.
+INSERT IGNORE INTO `cod_uf_municipio` (`cod_municipio`, `nome_municipio`, `uf`, `cod_uf`) VALUES (5208707, 'Goiânia', 'GO', 52);
