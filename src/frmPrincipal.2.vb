@@ -353,6 +353,7 @@ Partial Public Class frmPrincipal
                 AutoUpdate.modPrincipal.strNomeSistema = modPrincipal.nomeSistema
                 AutoUpdate.modPrincipal.intIdEmpresa = modPrincipal.intIdEmpresa
                 AutoUpdate.modPrincipal.intIdUsuario = modPrincipal.usuario.id
+                AutoUpdate.modUpdate.strCaminhoAtualizacao = modAutoUpdateLan.GetPastaAtualizacao()
                 AutoUpdate.modUpdate.strAtualizacaoDisponivel = ""
                 ' The timer is enabled before IniciaVerificacao starts the initial check.
                 TimerCheckUpdate.Enabled = True

@@ -487,6 +487,7 @@ Partial Public Class frmPrincipal
         AutoUpdate.modPrincipal.strNomeSistema = nomeSistema
         AutoUpdate.modPrincipal.intIdEmpresa = intIdEmpresa
         AutoUpdate.modPrincipal.intIdUsuario = usuario.id
+        AutoUpdate.modUpdate.strCaminhoAtualizacao = GetPastaAtualizacao()
 
         ' The status is cleared before the timer is enabled. Otherwise a "S", "N" or "E" left from
         ' an earlier check would be read on the first tick as the answer to this one.

@@ -1,8 +1,9 @@
 ' Stand-in for the maker's AutoUpdate library (and the AutoUpdateBatch namespace, which the program
 ' only imports). The check runs on its own thread and compares the running program's version with
-' the one written in version.dat in the folder strCaminhoAtualizacao (filled by the program from
-' its setting AutoUpdate.RemotePath); the answer goes to strAtualizacaoDisponivel: "S" newer,
-' "N" equal or older, "E" error (text in strMensagemErro). Files only, never a network call.
+' the one written in version.dat in the folder strCaminhoAtualizacao (filled by the program: the
+' FatT folder under its setting AutoUpdate.RemotePath); the answer goes to strAtualizacaoDisponivel:
+' "S" newer, "N" equal or older, "E" error (text in strMensagemErro). Files only, never a network
+' call.
 Imports System.IO
 Imports System.Reflection
 Imports System.Threading
