@@ -27,6 +27,7 @@ Public Class ForaTests
         Dim msgs = ResponderMensagens(Sub() modAutoUpdateLan.CheckUpdate(), DialogResult.No)
 
         Assert.Equal(If(oferece, {"Existe uma nova versão do sistema na rede (99.0)!" & vbNewLine & vbNewLine & "Deseja atualizar agora?"}, {}), msgs)
+        Directory.Delete(pasta, True)
     End Sub
 
     ' A DLL responde 0, 1 ou 2; IsIeValida lhe passa só os dígitos, então o 1 (não numérico) não chega por ela.
