@@ -203,7 +203,8 @@ Public Class frmCadastroConcessoes
         Dim strRetorno As String = ""
         Dim rs As New Recordset
 
-        If txtContrato.Text = "" Then
+        ' Com a máscara 000/0000, o Text da caixa vazia é "   /", nunca "".
+        If Not txtContrato.MaskCompleted Then
             MsgBox("Por favor, informe o número do contrato de concessão!", MsgBoxStyle.Exclamation)
             txtContrato.Select()
             Exit Sub

@@ -10,7 +10,7 @@ Public Class CadastroBancosTests
         Assert.Equal({"Dados gravados com sucesso!"}, msgs)
         Assert.Equal("Banco Itaú", ConsultarValor("SELECT nome FROM bancos WHERE numero = '341'"))
         frm.LocalizarBancosCadastro(CInt(frm.txtCodigoPrincipal.Text))
-        FecharJanelas()
+        Encerrar()
     End Sub
 
 End Class

@@ -12,4 +12,6 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
   ('sistema.cadastroUnicoClientesContatos', 'Boolean', 'False', 'False', 'Clientes e contatos no esquema de prefixo.', 0),
   ('sistema.backup.backupAutomatico', 'Boolean', 'False', 'False', 'Backup diário automático ao entrar.', 0),
   ('autoUpdate.rede.checarAoIniciar', 'Boolean', 'False', 'True', 'Indica se o sistema deve verificar atualizações na rede ao iniciar.', 0),
-  ('autoUpdate.internet.checarAoIniciar', 'Boolean', 'False', 'True', 'Indica se o sistema deve verificar atualizações na Internet ao iniciar.', 0);
+  ('autoUpdate.internet.checarAoIniciar', 'Boolean', 'False', 'True', 'Indica se o sistema deve verificar atualizações na Internet ao iniciar.', 0),
+  -- GetAliquotaPisCofins lê este parâmetro sem valor padrão (faturas avulsas, de CCT e de CCI).
+  ('fatura.pisCofins.aliquotasFixas', 'Boolean', 'False', 'False', 'Usa as mesmas alíquotas de PIS e COFINS em todos os meses.', 0);

@@ -1,0 +1,28 @@
+Public Class CadastroConcessoesTests
+
+    <Fact>
+    Public Sub NovaSalvarAlterarELocalizar()
+        PrepararBanco()
+        Dim frm As New frmCadastroConcessoes
+        frm.Show()
+        Dim msgs = ResponderMensagens(Sub()
+                                          frm.btNova.PerformClick()
+                                          frm.btSalvar.PerformClick() : frm.txtContrato.Text = "0122001"
+                                          frm.btSalvar.PerformClick() : frm.txtCodigoOns.Text = "4001"
+                                          frm.btSalvar.PerformClick() : frm.txtDescricao.Text = "LT Norte"
+                                          frm.btSalvar.PerformClick()
+                                          frm.txtDescricao.Text = "LT Norte II" : frm.btSalvar.PerformClick()
+                                      End Sub, DialogResult.Yes)
+        Assert.Equal({"Deseja que o sistema preencha o início das contas contábeis de acordo com o Manual de Contabilidade?",
+                      "Por favor, informe o número do contrato de concessão!", "Por favor, informe o código ONS da concessão!",
+                      "Por favor, digite a descrição da concessão!", "Dados gravados com sucesso!", "Dados gravados com sucesso!"}, msgs)
+        Assert.Equal("1 012/2001 LT Norte II 6101.2.01", ConsultarValor("SELECT CONCAT(COUNT(*), ' ', contrato, ' ', descricao, ' ', LEFT(conta_fat_cred_rede_basica, 9)) FROM concessoes"))
+        ResponderMensagens(Sub() frm.btNova.PerformClick(), DialogResult.No)
+        Assert.Equal("", frm.txtDescricao.Text)
+        frm.txtCodigo.Text = "1"
+        Teclar(frm.txtCodigo, Keys.Enter)
+        Assert.Equal({"012/2001", "LT Norte II", "6101.2.01.  .  . ."}, {frm.txtContrato.Text, frm.txtDescricao.Text, frm.txtContaFatCredRedeBasica.Text})
+        Encerrar()
+    End Sub
+
+End Class
