@@ -22,7 +22,11 @@ Public Class CadastroConcessoesTests
         frm.txtCodigo.Text = "1"
         Teclar(frm.txtCodigo, Keys.Enter)
         Assert.Equal({"012/2001", "LT Norte II", "6101.2.01.  .  . ."}, {frm.txtContrato.Text, frm.txtDescricao.Text, frm.txtContaFatCredRedeBasica.Text})
-        Encerrar()
+        ResponderMensagens(Sub() frm.btNova.PerformClick(), DialogResult.No)
+        frm.btLocalizar.PerformClick()
+        Pesquisar("norte 4001")
+        Assert.Equal({"00001", "LT Norte II", "True"}, {frm.txtCodigoPrincipal.Text, frm.txtDescricao.Text, frm.Enabled.ToString})
+        FecharJanelas()
     End Sub
 
 End Class

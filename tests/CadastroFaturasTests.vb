@@ -7,20 +7,15 @@ Friend Module ApoioJanelas
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controle, {New KeyEventArgs(tecla)})
     End Sub
 
-    ''' <summary>
-    ''' FecharJanelas depois de esconder as janelas e atender os eventos pendentes: no Mono, uma pintura
-    ''' que chega a uma janela já descartada derruba a caixa de mensagem do teste seguinte.
-    ''' </summary>
-    Public Sub Encerrar()
-        For Each janela As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            janela.Hide()
-        Next
-        Threading.Thread.Sleep(50)
-        Application.DoEvents()
-        FecharJanelas()
-        Threading.Thread.Sleep(50)
-        Application.DoEvents()
-    End Sub
+    ''' <summary>Na janela de pesquisa aberta, busca o critério e devolve a grade (Enter escolhe a primeira linha).</summary>
+    Public Function Pesquisar(ByVal criterio As String, Optional ByVal escolher As Boolean = True) As DataGridView
+        Dim pesquisa As frmPesquisaSimples = Application.OpenForms.OfType(Of frmPesquisaSimples)().Single()
+        pesquisa.txtCriterios.Text = criterio
+        pesquisa.btPesquisar.PerformClick()
+        Dim grade As DataGridView = pesquisa.Controls.Find("DataGridView1", True).Single()
+        If escolher Then Teclar(grade, Keys.Enter)
+        Return grade
+    End Function
 
 End Module
 
@@ -41,15 +36,16 @@ Public Class CadastroFaturasTests
         ExecutarSql("INSERT INTO mensagens_cct SET codigo_ons = 4001, mensagem = 'Encargo de conexão'")
         Dim frm As New frmCadastroFaturasAvulsasCct
         frm.Show(New Form) ' com dono, como o menu a abre: ao fechar, ela traz o dono à frente
-        Dim msgs = ResponderMensagens(Sub()
-                                          frm.btNova.PerformClick()
-                                          frm.txtCodigoOns.Text = "4001" : Teclar(frm.txtCodigoOns, Keys.Enter)
-                                          frm.dtpCompetencia.Value = #3/1/2024# : frm.rbTipoCct.Checked = True
-                                          frm.txtValor.Text = "1.000,00" : frm.chkParcelaUnica.Checked = False : frm.chkIncluirPisCofins.Checked = True
-                                          frm.btSalvar.PerformClick()
-                                      End Sub)
+        frm.btNova.PerformClick()
+        frm.btPesqCliente.PerformClick()
+        Pesquisar("teste")
+        frm.dtpCompetencia.Value = #3/1/2024# : frm.rbTipoCct.Checked = True
+        frm.txtValor.Text = "1.000,00" : frm.chkIncluirPisCofins.Checked = True
+        Assert.Equal("25/04/2024 1.101,93", frm.lvParcelas.Items(0).SubItems(2).Text & " " & frm.lvParcelas.Items(0).SubItems(3).Text)
+        frm.chkParcelaUnica.Checked = False
+        Dim msgs = ResponderMensagens(Sub() frm.btSalvar.PerformClick())
         Assert.Equal({"Fatura gravada com sucesso!"}, msgs)
-        Assert.Equal("cct 18.18 83.75 1101.93 3", ConsultarValor("SELECT CONCAT(tipo_fatura, ' ', valor_pis, ' ', valor_cofins, ' ', valor_total, ' ', qtde_parcelas) FROM faturas WHERE id_fatura = 2"))
+        Assert.Equal("1 4001 cct 18.18 83.75 1101.93 3", ConsultarValor("SELECT CONCAT(id_concessao, ' ', codigo_ons, ' ', tipo_fatura, ' ', valor_pis, ' ', valor_cofins, ' ', valor_total, ' ', qtde_parcelas) FROM faturas WHERE id_fatura = 2"))
         Assert.Equal("2024-04-15 367.31,2024-04-25 367.31,2024-05-05 367.31", ConsultarValor("SELECT GROUP_CONCAT(data_vencimento, ' ', valor_parcela ORDER BY id_parcela) FROM faturas_det WHERE id_fatura = 2"))
         Assert.Equal("Encargo de conexão", ConsultarValor("SELECT historico FROM faturas_historico WHERE id_fatura = 2 AND tipo_fatura = 'cct'"))
         ExecutarSql("UPDATE faturas_det SET valor_pago = 367.31 WHERE id_fatura = 2 AND id_parcela = 1")
@@ -59,7 +55,7 @@ Public Class CadastroFaturasTests
         Assert.Equal({"A fatura especificada não pode sofrer alterações pelo(s) seguinte(s) motivo(s): " & vbCrLf & vbCrLf & " ● A parcela 01-1 já foi quitada." & vbNewLine}, msgs)
         Assert.Equal({"1.000,00", "Usuária Teste S.A.", "(QUITADA) 367,31"}, {frm.txtValor.Text, frm.txtRazaoSocial.Text, frm.lvParcelas.Items(0).SubItems(3).Text})
         Assert.False(frm.btSalvar.Enabled)
-        Encerrar()
+        FecharJanelas()
     End Sub
 
     <Fact>
@@ -83,10 +79,21 @@ Public Class CadastroFaturasTests
         Assert.Equal({"9,90", "20,20", "3,36", "33,45"}, {frm.txtValorCorrecao.Text, frm.txtValorMulta.Text, frm.txtValorJuros.Text, frm.txtValor.Text})
         Assert.Equal("juros 33.45 1 1 33.45 2024-03-20", ConsultarValor("SELECT CONCAT(tipo_fatura, ' ', valor_total, ' ', juros_id_fatura_ref, ' ', juros_id_parcela_ref, ' ', valor_parcela, ' ', data_vencimento) FROM faturas f JOIN faturas_det p USING (id_fatura) WHERE id_fatura = 2"))
         frm.btNovo.PerformClick()
-        frm.txtCodigo.Text = "2"
-        Teclar(frm.txtCodigo, Keys.Enter)
+        frm.btLocalizar.PerformClick()
+        Pesquisar("juros")
         Assert.Equal({"33,45", "1", "Parcela 01 / Sub-Parcela: 1 (Em aberto)"}, {frm.txtValor.Text, frm.txtCodigoRef.Text, frm.cbParcelas.Text})
-        Encerrar()
+        FecharJanelas()
+    End Sub
+
+    <Fact>
+    Public Sub LocalizarParcelasSomenteLeitura()
+        PrepararFatura()
+        Dim principal As New frmPrincipal
+        principal.MenuFaturasLocalizarParcelas.PerformClick()
+        Dim grade = Pesquisar("teste 02/2024", False)
+        Assert.Equal({"000001", "01", "Usuária Teste S.A.", "1.000,00", "Não"}, {0, 1, 6, 8, 17}.Select(Function(i) grade.Rows(0).Cells(i).Value.ToString))
+        Assert.Equal(1, grade.RowCount)
+        FecharJanelas()
     End Sub
 
     <Fact>

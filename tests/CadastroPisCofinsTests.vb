@@ -25,7 +25,7 @@ Public Class CadastroPisCofinsTests
         msgs = ResponderMensagens(Sub() frm.btExcluir.PerformClick(), DialogResult.Yes)
         Assert.Equal("Alíquota excluída com sucesso!", msgs.Last)
         Assert.Equal(0L, ConsultarValor("SELECT COUNT(*) FROM aliquotas_pis_cofins"))
-        Encerrar()
+        FecharJanelas()
     End Sub
 
 End Class

@@ -24,7 +24,7 @@ Public Class CancelamentosTests
         msgs = ResponderMensagens(Sub() Teclar(frm.txtIdFatura, Keys.Enter))
         Assert.Equal({"A fatura informada possui bloqueios e não pode ser cancelada!"}, msgs)
         Assert.True(frm.chkCancelada.Checked And Not frm.btCancelar.Enabled)
-        Encerrar()
+        FecharJanelas()
     End Sub
 
     <Fact>
@@ -47,7 +47,7 @@ Public Class CancelamentosTests
         Assert.Equal("Baixa cancelada com sucesso!", Cancelar(1).Last)
         Assert.Equal("1 500.00 2024-03-15,2 0.00 -", ConsultarValor("SELECT GROUP_CONCAT(id_parcela, ' ', valor_pago, ' ', IFNULL(data_pagamento, '-') ORDER BY id_parcela) FROM faturas_det"))
         Assert.Equal("0 Aprovado P 2 Pagamento estornado", ConsultarValor("SELECT CONCAT((SELECT COUNT(*) FROM faturas_impostos), ' ', status, ' ', flag_tipo, ' ', c.id_parcela, ' ', motivo) FROM boletos, cancelamentos c"))
-        Encerrar()
+        FecharJanelas()
     End Sub
 
 End Class
