@@ -13,7 +13,9 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
   ('sistema.backup.backupAutomatico', 'Boolean', 'False', 'False', 'Backup diário automático ao entrar.', 0),
   ('autoUpdate.rede.checarAoIniciar', 'Boolean', 'False', 'True', 'Indica se o sistema deve verificar atualizações na rede ao iniciar.', 0),
   ('autoUpdate.internet.checarAoIniciar', 'Boolean', 'False', 'True', 'Indica se o sistema deve verificar atualizações na Internet ao iniciar.', 0),
-  ('boleto.arquivoRpt', 'String', 'boleto.rpt', 'boleto.rpt', 'Leiaute do boleto na pasta Report do programa (o código não tem valor padrão).', 0);
+  ('boleto.arquivoRpt', 'String', 'boleto.rpt', 'boleto.rpt', 'Leiaute do boleto na pasta Report do programa (o código não tem valor padrão).', 0),
+  -- GetAliquotaPisCofins lê este parâmetro sem valor padrão (faturas avulsas, de CCT e de CCI).
+  ('fatura.pisCofins.aliquotasFixas', 'Boolean', 'False', 'False', 'Usa as mesmas alíquotas de PIS e COFINS em todos os meses.', 0);
 
 -- Parâmetros que as faturas em HTML, o envio e a exportação leem sem valor padrão
 -- (um valor vazio lido como booleano cai em erro).
