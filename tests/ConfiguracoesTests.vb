@@ -1,0 +1,37 @@
+Public Class ConfiguracoesTests
+
+    ' Seleciona o parâmetro na lista da tela, informa o valor e clica em Salvar; devolve as mensagens.
+    Private Function Gravar(ByVal frm As frmConfiguracoes, ByVal nome As String, ByVal valor As String) As List(Of String)
+        frm.lvParametros.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = nome).Selected = True
+        If frm.chkValor.Visible Then frm.chkValor.Checked = CBool(valor) Else frm.txtValor.Text = valor
+        Return ResponderMensagens(Sub() frm.btSalvar.PerformClick())
+    End Function
+
+    <Fact>
+    Public Sub ParametroGravadoPelaTelaPorTipo()
+        PrepararBanco()
+        ExecutarSql("INSERT INTO configuracoes (nome, tipo, valor, descricao) VALUES ('teste.texto', 'String', 'a', 'Texto'), " &
+                    "('teste.inteiro', 'Número Inteiro', '1', 'Inteiro'), ('teste.real', 'Número Real', '0,5', 'Real'), ('teste.booleano', 'Boolean', 'False', 'Lógico')")
+        Dim frm As New frmConfiguracoes
+        frm.txtLocalizar.Text = "teste."
+        frm.Show()
+        Assert.Equal(4, frm.lvParametros.Items.Count)
+
+        Gravar(frm, "teste.texto", "C:\faturas\'x'")
+        Gravar(frm, "teste.inteiro", "42")
+        Gravar(frm, "teste.real", "2,75")
+        Gravar(frm, "teste.booleano", "True")
+        Assert.Equal("C:\faturas\'x'", GetConfig("teste.texto"))
+        Assert.Equal(42, GetConfig("teste.inteiro"))
+        Assert.Equal(2.75, GetConfig("teste.real"))
+        Assert.Equal(True, GetConfig("teste.booleano"))
+        Assert.Equal("Real", ConsultarValor("SELECT descricao FROM configuracoes WHERE nome = 'teste.real'"))
+
+        Assert.Equal({"O valor informado não é um número inteiro!"}, Gravar(frm, "teste.inteiro", "4,5"))
+        Assert.Equal({"O valor informado não é um número real!"}, Gravar(frm, "teste.real", "abc"))
+        Assert.Equal(42, GetConfig("teste.inteiro"))
+        Assert.Equal(2.75, GetConfig("teste.real"))
+        FecharJanelas()
+    End Sub
+
+End Class
