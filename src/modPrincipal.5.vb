@@ -367,7 +367,8 @@ Partial Module modPrincipal
     End Function
 
     Public Function GetProxyPass() As String
-        Return My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CalvaBex\" & nomeSistema & "\Proxy", "ProxyPassword", "")
+        ' SetProxyPass grava a senha passada por Crypt; Crypt de novo a devolve como foi digitada.
+        Return Crypt(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\CalvaBex\" & nomeSistema & "\Proxy", "ProxyPassword", ""))
     End Function
 
 #End Region

@@ -1,3 +1,5 @@
+Imports Microsoft.Win32
+
 Public Class ConfiguracoesTests
 
     ' Seleciona o parâmetro na lista da tela, informa o valor e clica em Salvar; devolve as mensagens.
@@ -32,6 +34,30 @@ Public Class ConfiguracoesTests
         Assert.Equal(42, GetConfig("teste.inteiro"))
         Assert.Equal(2.75, GetConfig("teste.real"))
         FecharJanelas()
+    End Sub
+
+    <Fact>
+    Public Sub ProxyGravadoNoRegistroEVoltaParaATela()
+        Dim chave As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\CalvaBex\" & nomeSistema & "\Proxy")
+        Dim nomes() As String = {"ProxyAtivo", "ProxyHostname", "ProxyPort", "ProxyUsername", "ProxyPassword"}
+        Dim antes = nomes.Where(Function(n) chave.GetValue(n) IsNot Nothing).ToDictionary(Function(n) n, Function(n) Tuple.Create(chave.GetValue(n), chave.GetValueKind(n)))
+        Try
+            Dim frm As New frmConfiguracoesProxy
+            frm.Show()
+            frm.chkProxyAtivo.Checked = True
+            frm.txtHost.Text = "proxy.local" : frm.txtPorta.Text = "3128" : frm.txtUsuario.Text = "joao" : frm.txtSenha.Text = "s3nh@"
+            ResponderMensagens(Sub() frm.btSalvar.PerformClick())
+            Assert.Equal({"True", "proxy.local", "3128", "joao", "s3nh@"}, {CStr(GetProxyStatus()), GetProxyHost(), GetProxyPort(), GetProxyUser(), GetProxyPass()})
+
+            frm = New frmConfiguracoesProxy
+            frm.Show()
+            Assert.Equal({"True", "proxy.local", "3128", "joao", "s3nh@"}, {CStr(frm.chkProxyAtivo.Checked), frm.txtHost.Text, frm.txtPorta.Text, frm.txtUsuario.Text, frm.txtSenha.Text})
+            FecharJanelas()
+        Finally
+            For Each n As String In nomes
+                If antes.ContainsKey(n) Then chave.SetValue(n, antes(n).Item1, antes(n).Item2) Else chave.DeleteValue(n, False)
+            Next
+        End Try
     End Sub
 
 End Class
