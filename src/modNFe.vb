@@ -103,7 +103,7 @@ Module modNFe
 
         ElseIf sRetorno = "-1" Then
 
-            Return 1
+            Return numeracaoInicial
 
         Else
 

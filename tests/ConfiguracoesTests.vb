@@ -60,4 +60,28 @@ Public Class ConfiguracoesTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub NumeroCanceladoEPuladoENumeroRetiradoVoltaALivre()
+        PrepararBanco()
+        Assert.Equal(5, modNFe.GetFirstAvailableIdNFe(5))
+        ExecutarSql("INSERT INTO configuracoes (nome, tipo, valor) VALUES ('sistema.nfe.numeracaoInicial', 'Número Inteiro', '5')")
+        ExecutarSql("INSERT INTO faturas (id_fatura, id_nfe, chave_acesso_nfe) VALUES (1, 5, NULL), (2, 7, '52240112345678000195550010000000071000000070')")
+        Dim frm As New frmNFeGerenciarNumeracao
+        frm.Show()
+        Assert.Equal("6", frm.txtProximoNumero.Text)
+
+        frm.txtNumeroCancelar.Text = "6"
+        ResponderMensagens(Sub() frm.btCancelarNumero.PerformClick(), DialogResult.Yes)
+        Assert.Equal(8, modNFe.GetFirstAvailableIdNFe(5))
+        Assert.Equal({"5", "6", "7"}, frm.lvNumeros.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+
+        frm.lvNumeros.Items(2).Selected = True
+        Assert.Equal({"A NF-e desta fatura já tem chave de acesso; o número não pode ser retirado."}, ResponderMensagens(Sub() frm.btLimparNumero.PerformClick()))
+        frm.lvNumeros.Items(0).Selected = True
+        ResponderMensagens(Sub() frm.btLimparNumero.PerformClick(), DialogResult.Yes)
+        Assert.Equal({DBNull.Value, 7}, ConsultarTabela("SELECT id_nfe FROM faturas ORDER BY id_fatura").Rows.Cast(Of DataRow)().Select(Function(r) r(0)))
+        Assert.Equal("5", frm.txtProximoNumero.Text)
+        FecharJanelas()
+    End Sub
+
 End Class
