@@ -378,6 +378,12 @@ Partial Public Class frmPrincipal
         End If
     End Sub
 
+    Private Sub MenuFerramentasBancoDadosParametrosConexao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFerramentasBancoDadosParametrosConexao.Click
+        ' Só o registro: não depende da conexão. Os novos parâmetros valem no próximo login.
+        Dim objForm As New frmMySqlConfig
+        objForm.Show(Me)
+    End Sub
+
     Private Sub MenuManutencaoAtualizarTabelaConfiguracao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuManutencaoAtualizarTabelaConfiguracao.Click
         If getEstadoConexao() = 1 Then
             Dim objForm As New frmManutencaoParametrosConfiguracao
@@ -487,6 +493,7 @@ Partial Public Class frmPrincipal
         AutoUpdate.modPrincipal.strNomeSistema = nomeSistema
         AutoUpdate.modPrincipal.intIdEmpresa = intIdEmpresa
         AutoUpdate.modPrincipal.intIdUsuario = usuario.id
+        AutoUpdate.modUpdate.strCaminhoAtualizacao = GetPastaAtualizacao()
 
         ' The status is cleared before the timer is enabled. Otherwise a "S", "N" or "E" left from
         ' an earlier check would be read on the first tick as the answer to this one.
