@@ -8,7 +8,7 @@ bash scripts/correio.sh
 dotnet build src/FatTransmissoNET.vbproj -v q -nologo
 if [ -z "$DISPLAY" ]; then
   export DISPLAY=:99
-  pgrep -f "Xvfb :99" >/dev/null || { Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & sleep 2; }
+  pgrep -f "Xvfb :99" >/dev/null || { Xvfb :99 -screen 0 1280x1024x24 -noreset >/dev/null 2>&1 & sleep 2; }
 fi
 # Como o Windows, que procura primeiro na pasta do programa o que ele chama só pelo nome (explorer.exe).
 export PATH="$PWD/src/bin/Debug/net48:$PATH"

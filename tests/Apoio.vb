@@ -112,9 +112,15 @@ Public Module Apoio
 
     ''' <summary>Fecha as janelas que a ação deixou abertas.</summary>
     Public Sub FecharJanelas()
-        For Each janela As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            janela.Dispose()
+        ' Escondidas antes, e com os avisos pendentes do X tratados: o que chega a uma janela já
+        ' descartada se repete no laço de mensagens do teste seguinte.
+        Dim janelas As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+        janelas.ForEach(Sub(janela) janela.Hide())
+        For i As Integer = 1 To 3
+            Application.DoEvents()
+            Threading.Thread.Sleep(30)
         Next
+        janelas.ForEach(Sub(janela) janela.Dispose())
     End Sub
 
 End Module
