@@ -353,8 +353,8 @@ Module modBoletoBancoDoBrasil
             sArquivo &= Space(1) 'Código da carteria
 
             'Sequência da instrução a ser cancelada == usar o ID da parcela
-            sArquivo &= String.Concat(rstCliente.Fields("codigo_ons").Value, Format(rst.Fields("id_fatura").Value, _
-                                        "000000"), Format(rst.Fields("id_parcela").Value, "00"), rst.Fields("id_sub_parcela").Value).PadRight(15, " ")
+            sArquivo &= String.Concat(New Object() {rstCliente.Fields("codigo_ons").Value, Format(rst.Fields("id_fatura").Value, _
+                                        "000000"), Format(rst.Fields("id_parcela").Value, "00"), rst.Fields("id_sub_parcela").Value}).PadRight(15, " ")
 
             sArquivo &= Format(rst.Fields("data_vencimento").Value, "ddMMyyyy") 'data limite
 

@@ -58,7 +58,7 @@ Module modBoletoBradesco
       ' This control number uses the same layout GetIdentificacaoBoleto rebuilds: client code,
       ' then the 6-digit invoice id, the 2-digit instalment and the sub-instalment. Keep both in
       ' step so return files map back to the instalment.
-      strRemessa &= String.Concat(rst2.Fields("codigo_ons").Value, Format(rst.Fields("id_fatura").Value, "000000"), Format(rst.Fields("id_parcela").Value, "00"), rst.Fields("id_sub_parcela").Value).PadRight(25, " ") 'TAMANHO 25 pos 038 Nº de Controle do certificado (Alfanumérico)
+      strRemessa &= String.Concat(New Object() {rst2.Fields("codigo_ons").Value, Format(rst.Fields("id_fatura").Value, "000000"), Format(rst.Fields("id_parcela").Value, "00"), rst.Fields("id_sub_parcela").Value}).PadRight(25, " ") 'TAMANHO 25 pos 038 Nº de Controle do certificado (Alfanumérico)
       strRemessa &= "".PadLeft(3, "0") 'TAMANHO 3 pos 063 Código da carteira (Número)
       strRemessa &= "0" 'TAMANHO 1 pos 066 Identificação de Boleto para déb. automático (Número)
       strRemessa &= "".PadLeft(4, "0") 'TAMANHO 4 pos 067 Instruções/Alegações (Alfanumérico)

@@ -87,7 +87,7 @@ Module modBoletoItau
             ' character. That works only with a 4-character client code and a one-digit
             ' sub-installment. Example: invoice 123, installment 2, sub 1 gives the client code
             ' followed by "000123021".
-            remessa += String.Concat(rstSacado.Fields("codigo_ons").Value.ToString(), Format(rst.Fields("id_fatura").Value, "000000"), Format(rst.Fields("id_parcela").Value, "00"), rst.Fields("id_sub_parcela").Value).PadRight(25, " ")
+            remessa += String.Concat(New Object() {rstSacado.Fields("codigo_ons").Value.ToString(), Format(rst.Fields("id_fatura").Value, "000000"), Format(rst.Fields("id_parcela").Value, "00"), rst.Fields("id_sub_parcela").Value}).PadRight(25, " ")
             ' codigo cliente / 6 digitos id_fatura / 2 dígitos id_parcela / ID Sub-parcela 
             remessa += Mid(rst.Fields("nosso_numero").Value, 5, 8)
             remessa += "0000000000000"

@@ -114,7 +114,7 @@ Module modBoletoSantander
             ' sub-parcela, right-padded to 15. With code ABC, fatura 42, parcela 3 and sub-parcela
             ' 1 this gives ABC000042031. GetIdentificacaoBoleto builds the same string, so both
             ' must change together or return lookups will not match.
-            strLinha = strLinha & String.Concat(rstClientes.Fields("codigo_ons").Value, Format(rst.Fields("id_fatura").Value, "000000"), Format(rst.Fields("id_parcela").Value, "00"), rst.Fields("id_sub_parcela").Value).PadRight(15, Chr(32))
+            strLinha = strLinha & String.Concat(New Object() {rstClientes.Fields("codigo_ons").Value, Format(rst.Fields("id_fatura").Value, "000000"), Format(rst.Fields("id_parcela").Value, "00"), rst.Fields("id_sub_parcela").Value}).PadRight(15, Chr(32))
             strLinha = strLinha & Format(rst.Fields("data_vencimento").Value, "ddMMyyyy")
             Dim dblValorRetencaoTotal As Double = GetValorRetencaoTotal(rst.Fields("valor_parcela").Value, rstClientes.Fields("codigo_ons").Value)
             ' Amount is the installment minus GetValorRetencaoTotal's result, in cents,

@@ -13,3 +13,10 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
   ('sistema.backup.backupAutomatico', 'Boolean', 'False', 'False', 'Backup diário automático ao entrar.', 0),
   ('autoUpdate.rede.checarAoIniciar', 'Boolean', 'False', 'True', 'Indica se o sistema deve verificar atualizações na rede ao iniciar.', 0),
   ('autoUpdate.internet.checarAoIniciar', 'Boolean', 'False', 'True', 'Indica se o sistema deve verificar atualizações na Internet ao iniciar.', 0);
+
+-- Sem estas linhas os boletos falham: todo GetArquivoRemessa soma 1 a boleto.sequencialRemessa
+-- (sem a linha, GetConfig devolve "") e BaixarParcela compara a diferença paga a menor com
+-- fatura.toleranciaArredondamento (Número Real, vírgula decimal como a cultura pt-BR grava).
+INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES
+  ('boleto.sequencialRemessa', 'Número Inteiro', '0', '0', 'Número do último arquivo de remessa de boletos.', 0),
+  ('fatura.toleranciaArredondamento', 'Número Real', '0,05', '0,05', 'Diferença paga a menor a partir da qual a baixa lança uma nova sub-parcela.', 0);
