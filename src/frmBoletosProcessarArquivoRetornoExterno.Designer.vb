@@ -103,12 +103,12 @@ Partial Class frmBoletosProcessarArquivoRetornoExterno
         'ColumnHeader2
         '
         Me.ColumnHeader2.Text = "Fat./Parc./Sub"
-        Me.ColumnHeader2.Width = 90
+        Me.ColumnHeader2.Width = 100
         '
         'ColumnHeader3
         '
         Me.ColumnHeader3.Text = "Ocorrência"
-        Me.ColumnHeader3.Width = 250
+        Me.ColumnHeader3.Width = 220
         '
         'ColumnHeader4
         '
@@ -119,7 +119,7 @@ Partial Class frmBoletosProcessarArquivoRetornoExterno
         'ColumnHeader5
         '
         Me.ColumnHeader5.Text = "Situação"
-        Me.ColumnHeader5.Width = 110
+        Me.ColumnHeader5.Width = 130
         '
         'GroupBox2
         '

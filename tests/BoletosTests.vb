@@ -1,14 +1,27 @@
 Imports System.IO
 
 Public Class BoletosTests
+    Implements IDisposable
+
+    ' Sob o Mono, uma janela descartada com eventos do X ainda na fila (pintura, configuração)
+    ' os recebe depois e lança ObjectDisposedException no laço de mensagens de outro teste: a
+    ' fila é esvaziada antes de descartar as janelas.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For i As Integer = 1 To 5
+            Threading.Thread.Sleep(20)
+            Application.DoEvents()
+        Next
+        FecharJanelas()
+    End Sub
 
     ' Parcela 1 da fatura 42: R$ 1.000,00 de um cliente que retém 5,85% (R$ 58,50), boleto de R$ 941,50.
     Private Const Identificacao As String = "1234000042011"
 
     ''' <summary>
-    ''' Por banco: carteira e conta corrente (o Itaú usa 5 dígitos, o BNB 7); valor em centavos que a remessa registra (BB e Santander descontam a
-    ''' retenção, o BNB lê valor_documento); posições, no retorno (segmento T ou registro 1), do
-    ''' nosso número e da identificação que a remessa mandou.
+    ''' Por banco: carteira e conta corrente (o Itaú usa 5 dígitos, o BNB 7); valor em centavos
+    ''' que a remessa registra (BB e Santander descontam a retenção, o BNB lê valor_documento);
+    ''' posições, no retorno (segmento T ou registro 1), do nosso número e da identificação que a
+    ''' remessa mandou.
     ''' </summary>
     <Theory>
     <InlineData("001", "17", "0012345", "94150", 38, 59)>
@@ -70,7 +83,24 @@ Public Class BoletosTests
         Assert.Equal("Pago", ConsultarValor("SELECT status FROM boletos WHERE id_parcela = 1"))
         Assert.Equal(0D, CDec(parcelas.Rows(1)("valor_pago")))
         Assert.Equal("Parcela baixada", frmRetorno.lvOcorrencias.Items(0).SubItems(4).Text)
-        FecharJanelas()
+    End Sub
+
+    <Fact>
+    Public Sub PagamentoAMenorLancaSubParcelaEBaixaUmaVezSo()
+        PrepararBoletos("237", "09", "0012345")
+        ExecutarSql("UPDATE faturas_det SET nosso_numero = '000000420118' WHERE id_parcela = 1")
+        ExecutarSql("INSERT INTO boletos (id_fatura, id_parcela, id_sub_parcela, status) VALUES (42, 1, 1, 'Aprovado')")
+        Dim arquivo As String = Path.Combine(Path.GetTempPath(), Prefixo & ".ret")
+        File.WriteAllLines(arquivo, {Linha(400, 1, "02RETORNO", 77, "237"), Linha(400, 1, "1", 71, "000000420118", 109, "06", 111, "120325", 147, "100325", 254, "0000000090000")})
+        Dim frm As New frmBoletosProcessarArquivoRetornoExterno
+        frm.Show()
+        frm.txtArquivo.Text = arquivo
+        ResponderMensagens(Sub() frm.btProcessar.PerformClick())
+        ResponderMensagens(Sub() frm.btProcessar.PerformClick())
+        Assert.Equal("Parcela já baixada", frm.lvOcorrencias.Items(0).SubItems(4).Text)
+        ' R$ 1.000,00 - R$ 900,00 pagos - R$ 58,50 retidos: a diferença vira a sub-parcela 2.
+        Assert.Equal(900D, CDec(ConsultarValor("SELECT valor_pago FROM faturas_det WHERE id_parcela = 1 AND id_sub_parcela = 1")))
+        Assert.Equal(41.5D, CDec(ConsultarValor("SELECT valor_parcela FROM faturas_det WHERE id_parcela = 1 AND id_sub_parcela = 2")))
     End Sub
 
     <Fact>
@@ -88,7 +118,6 @@ Public Class BoletosTests
         frmRetorno.txtArquivo.Text = Path.Combine(Path.GetTempPath(), Prefixo & ".ret")
         File.WriteAllLines(frmRetorno.txtArquivo.Text, {Linha(400, 1, "02RETORNO", 77, "341")})
         Assert.Equal({"O arquivo selecionado não é um arquivo de retorno do banco 237 (configuração boleto.numeroBanco)!"}, ResponderMensagens(Sub() frmRetorno.btProcessar.PerformClick()))
-        FecharJanelas()
     End Sub
 
     <Fact>
@@ -111,7 +140,6 @@ Public Class BoletosTests
         Dim frmGerar As New frmBoletosGerarArquivoRemessa
         frmGerar.Show()
         Assert.Equal(1, frmGerar.lvParcelas.Items.Count)
-        FecharJanelas()
     End Sub
 
     ''' <summary>Cliente 1234 com contato 'DOC', fatura 42 com duas parcelas de R$ 1.000,00 e as configurações dos seis bancos.</summary>
