@@ -81,3 +81,8 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
 
 -- O município da empresa: o registro B procura nesta tabela os códigos da UF e do município.
 INSERT IGNORE INTO `cod_uf_municipio` (`cod_municipio`, `nome_municipio`, `uf`, `cod_uf`) VALUES (5208707, 'Goiânia', 'GO', 52);
+
+-- Boletos: todo GetArquivoRemessa soma 1 a boleto.sequencialRemessa (sem a linha, GetConfig
+-- devolve "").
+INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES
+  ('boleto.sequencialRemessa', 'Número Inteiro', '0', '0', 'Número do último arquivo de remessa de boletos.', 0);
