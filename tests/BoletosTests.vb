@@ -3,14 +3,7 @@ Imports System.IO
 Public Class BoletosTests
     Implements IDisposable
 
-    ' Sob o Mono, uma janela descartada com eventos do X ainda na fila (pintura, configuração)
-    ' os recebe depois e lança ObjectDisposedException no laço de mensagens de outro teste: a
-    ' fila é esvaziada antes de descartar as janelas.
     Public Sub Dispose() Implements IDisposable.Dispose
-        For i As Integer = 1 To 5
-            Threading.Thread.Sleep(20)
-            Application.DoEvents()
-        Next
         FecharJanelas()
     End Sub
 
@@ -152,8 +145,7 @@ Public Class BoletosTests
         ExecutarSql("INSERT INTO faturas_det (id_fatura, id_parcela, id_sub_parcela, valor_parcela, data_vencimento) VALUES (42, 1, 1, 1000, '2025-03-10'), (42, 2, 1, 1000, '2025-04-10')")
         ExecutarSql("INSERT INTO configuracoes (nome, tipo, valor) VALUES ('boleto.numeroBanco', 'String', ?), ('boleto.carteira', 'String', ?), " &
                     "('boleto.cedente.agencia', 'String', '1234'), ('boleto.cedente.agenciaDigito', 'String', '5'), ('boleto.cedente.contaCorrente', 'String', ?), " &
-                    "('boleto.cedente.contaCorrenteDigito', 'String', '6'), ('boleto.convenio', 'String', '1234567'), ('boleto.cedente.codigo', 'String', '1234567'), " &
-                    "('aliquota.retencao.cofins', 'Número Real', '3'), ('aliquota.retencao.csll', 'Número Real', '1'), ('aliquota.retencao.irrf', 'Número Real', '1,2'), ('aliquota.retencao.pis', 'Número Real', '0,65')", banco, carteira, conta)
+                    "('boleto.cedente.contaCorrenteDigito', 'String', '6'), ('boleto.convenio', 'String', '1234567'), ('boleto.cedente.codigo', 'String', '1234567')", banco, carteira, conta)
     End Sub
 
     ''' <summary>Uma linha de arquivo CNAB: espaços com cada valor na sua posição (1-based).</summary>

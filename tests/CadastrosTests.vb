@@ -23,7 +23,7 @@ Public Class CadastrosTests
         outra.LocalizarCliente(1234)
         Assert.Equal("Cliente S.A.", outra.txtRazaoSocial.Text)
         Assert.Equal("Financeiro", outra.dgvContatos.Rows(0).Cells("colNome").Value)
-        Application.DoEvents() : FecharJanelas()
+        FecharJanelas()
     End Sub
 
     <Fact>
@@ -37,7 +37,7 @@ Public Class CadastrosTests
         frm.txtCodigo.Text = "99" : frm.txtCnpj.Text = "11222333000182"
         Assert.Equal({"O CNPJ/CPF informado não é válido!"}, ResponderMensagens(Sub() frm.btSalvar.PerformClick()))
         Assert.Equal("Outro", ConsultarValor("SELECT GROUP_CONCAT(razao_social) FROM clientes"))
-        Application.DoEvents() : FecharJanelas()
+        FecharJanelas()
     End Sub
 
     <Fact>
@@ -54,7 +54,7 @@ Public Class CadastrosTests
         outra.LocalizarContato(CInt(frm.txtCodigo.Text))
         Assert.Equal("a@cliente.com.br; b@cliente.com.br", outra.txtEmail.Text)
         Assert.Equal("Recife", outra.txtCidade.Text)
-        Application.DoEvents() : FecharJanelas()
+        FecharJanelas()
     End Sub
 
     <Fact>
@@ -68,7 +68,7 @@ Public Class CadastrosTests
         outra.Show()
         outra.LocalizarGrupoEmpresarial(CInt(frm.txtCodigo.Text))
         Assert.Equal("Grupo Norte", outra.txtDescricao.Text)
-        Application.DoEvents() : FecharJanelas()
+        FecharJanelas()
     End Sub
 
     <Fact>
@@ -86,7 +86,7 @@ Public Class CadastrosTests
         outra.LocalizarContaEmail(CInt(frm.txtCodigo.Text))
         Assert.Equal("465", outra.txtSmtpPorta.Text)
         Assert.True(outra.chkEnableSsl.Checked)
-        Application.DoEvents() : FecharJanelas()
+        FecharJanelas()
     End Sub
 
 End Class
