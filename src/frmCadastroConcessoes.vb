@@ -16,7 +16,18 @@ Public Class frmCadastroConcessoes
     End Sub
 
     Private Sub btExcluir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btExcluir.Click
+        Dim strRetorno As String = ""
 
+        If MsgBox("Tem certeza de que deseja excluir a concessão selecionada?" & vbNewLine & vbNewLine & _
+                    "Esta operação não possui retorno.", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+            strRetorno = ExecutarParametros("DELETE FROM `concessoes` WHERE `id` = ? ", txtCodigoPrincipal.Text)
+            If strRetorno = "" Then
+                LimparCampos(False)
+                MsgBox("Concessão excluída com sucesso!", MsgBoxStyle.Information)
+            Else
+                MsgBox("Ocorreu um erro ao excluir a concessão selecionada!" & vbNewLine & vbNewLine & strRetorno, MsgBoxStyle.Exclamation)
+            End If
+        End If
     End Sub
 
     Private Sub btLocalizar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btLocalizar.Click

@@ -335,6 +335,10 @@ Public Class frmFaturasHtml
                                   strConsultaClientesSemContato & vbNewLine & _
                                   "Cadastre um contato para envio de documentos através do Cadastro de Clientes e tente novamente.", modPrincipal.nomeSistema, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
+            Case rbEnviarSelecionada.Checked And lvFaturas.SelectedItems.Count <> 1
+                ' ClientesSemContato reads SelectedItems(0): without one selected invoice, the
+                ' send itself asks for the selection.
+                EnviarFaturaSelecionadaEmail()
             Case rbEnviarSelecionada.Checked
                 strConsultaClientesSemContato = ClientesSemContato(False)
 

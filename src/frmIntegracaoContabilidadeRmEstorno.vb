@@ -112,9 +112,9 @@ Public Class frmIntegracaoContabilidadeRmEstorno
             strSQL = strSQL & "AND `data_exportacao_contabil` IS NOT NULL "
             strSQL = strSQL & "AND `flag_cancelada` = 'N' "
 
-            ' Indices 0 and 1 never filter by concession. From index 2 on, the id kept in the
+            ' Index 0 (TODAS) never filters by concession. From index 1 on, the id kept in the
             ' hidden txtCodigoConcessao is added to the filter.
-            If cbContratoConcessao.SelectedIndex > 1 Then
+            If cbContratoConcessao.SelectedIndex > 0 Then
                 strSQL = strSQL & "AND `id_concessao` = " & txtCodigoConcessao.Text & " "
             End If
 
@@ -131,7 +131,7 @@ Public Class frmIntegracaoContabilidadeRmEstorno
             strSQL = strSQL & "AND `p`.`data_exportacao_contabil` IS NOT NULL "
             strSQL = strSQL & "AND `flag_cancelada` = 'N' "
 
-            If cbContratoConcessao.SelectedIndex > 1 Then
+            If cbContratoConcessao.SelectedIndex > 0 Then
                 strSQL = strSQL & "AND `id_concessao` = " & txtCodigoConcessao.Text & " "
             End If
 

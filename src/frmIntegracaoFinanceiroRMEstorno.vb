@@ -149,10 +149,10 @@ Public Class frmIntegracaoFinanceiroRmEstorno
             strSQL &= "AND `f`.`flag_cancelada` = 'N' "
             strSQL &= "AND `f`.`data_exportacao_financeiro` IS NOT NULL "
 
-            ' Only indices above 1 filter by a concession; entries 0 and 1 leave the query
+            ' Only indices above 0 filter by a concession; entry 0 (TODAS) leaves the query
             ' unfiltered. The id comes from txtCodigoConcessao, filled by GetDadosConcessao, and
             ' is inserted without quotes, so it must be numeric.
-            If (Me.cbContratoConcessao.SelectedIndex > 1) Then
+            If (Me.cbContratoConcessao.SelectedIndex > 0) Then
                 strSQL &= "AND `id_concessao` = " & Me.txtCodigoConcessao.Text & " "
             End If
 
@@ -170,7 +170,7 @@ Public Class frmIntegracaoFinanceiroRmEstorno
             strSQL &= "AND `p`.`data_exportacao_financeiro` IS NOT NULL "
             strSQL &= "AND `flag_cancelada` = 'N' "
 
-            If (Me.cbContratoConcessao.SelectedIndex > 1) Then
+            If (Me.cbContratoConcessao.SelectedIndex > 0) Then
                 strSQL &= "AND `id_concessao` = " & Me.txtCodigoConcessao.Text & " "
             End If
 

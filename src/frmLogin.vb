@@ -14,7 +14,8 @@ Public Class frmLogin
 
     ''' <summary>
     ''' Lê a conexão ativa do registro (a senha passa pelo Crypt, como o frmMySqlConfig a grava),
-    ''' conecta ao esquema de prefixo e lista os bancos das empresas.
+    ''' conecta ao esquema de prefixo e lista os bancos das empresas. Ao trocar de usuário ou de
+    ''' empresa, conecta ao banco da empresa em uso: a janela principal ainda grava nele a saída.
     ''' </summary>
     Private Sub CarregarEmpresas()
         Dim strSQL As String = ""
@@ -33,7 +34,7 @@ Public Class frmLogin
             Desconectar()
         End If
 
-        strErro = Conectar(mySqlHostName, mySqlPort, strPrefixoTabelas, mySqlUserName, mySqlPassWord)
+        strErro = Conectar(mySqlHostName, mySqlPort, IIf(strBancoDados = "", strPrefixoTabelas, strBancoDados), mySqlUserName, mySqlPassWord)
         If strErro <> "" Then
             ShowMsgBox(Me, "Não foi possível conectar ao servidor de banco de dados!" & vbCrLf & vbCrLf & strErro & vbCrLf & vbCrLf & "Verifique os parâmetros de conexão.", nomeSistema, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
@@ -103,6 +104,7 @@ Public Class frmLogin
 
         mySqlDataBase = cmbEmpresas.Text
         strBancoDados = cmbEmpresas.Text
+        strNomeEmpresa = cmbEmpresas.Text
 
         ' A janela principal é a instância padrão (o frmFaturasHtml a usa como dona). Com
         ' AfterAllFormsClose o programa segue aberto enquanto ela estiver aberta.
@@ -119,9 +121,10 @@ Public Class frmLogin
     End Sub
 
     ' O frmMySqlConfig mostra o login de novo ao confirmar; ao cancelar, é aqui que o login volta.
-    ' A conexão ativa pode ter mudado: as empresas são lidas outra vez.
+    ' A conexão ativa pode ter mudado: as empresas são lidas outra vez, a partir do prefixo.
     Private Sub frmMySqlConfig_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
         Me.Show()
+        strBancoDados = ""
         CarregarEmpresas()
     End Sub
 

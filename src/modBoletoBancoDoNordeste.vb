@@ -71,10 +71,12 @@ Module modBoletoBancoDoNordeste
         '103-108-X(6)-IDENTIFICAÇÃO DO SISTEMA
         sBuffer &= GetConfig("boleto.codigoUsuario")
 
-        '109-391-X(283)-BRANCOS
-        sBuffer &= Space(291)
+        '107-391-X(285)-BRANCOS (os campos acima ocupam 106 posições)
+        sBuffer &= Space(285)
 
-        '392-394-X(394)-NÚMERO SEQUENCIAL DE REMESSA
+        '392-394-9(3)-NÚMERO SEQUENCIAL DE REMESSA
+        sBuffer &= Format(sequencialRemessa, "000")
+
         '395-400-9(6)-NÚMERO SEQUENCIAL DO REGISTRO
         sBuffer &= Format(sequencialLinha, "000000") & vbCrLf
 

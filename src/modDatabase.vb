@@ -186,9 +186,9 @@ Module modDatabase
             Dim strResult As String
             strResult = FatTransmissão.NET.Consultar(sql, rs)
 
-            ' The grid is rebuilt only on "". An empty result or an error leaves the previous grid
-            ' as it was, and the text from Consultar is not shown.
-            If strResult = "" Then
+            ' The grid is rebuilt on "" and on "-1" (no rows: an empty grid). An error leaves the
+            ' previous grid as it was, and the text from Consultar is not shown.
+            If strResult = "" Or strResult = "-1" Then
                 ' Clearing first keeps the columns of an earlier query from staying beside the new
                 ' ones.
                 pDataGridView.Columns.Clear()

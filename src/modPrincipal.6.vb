@@ -115,11 +115,13 @@ Partial Module modPrincipal
         If sMsgErro <> "" Then
             'erro
         Else
-            ' Only the first instalment row is checked, i.e. the lowest id_parcela and
-            ' id_sub_parcela. When the query returns an error no Return runs, so the function
-            ' yields False, the Boolean default. IsFaturaCancelada and IsFaturaContabilizada
-            ' follow the same rule.
-            Return IIf(rsLocal.Fields("valor_pago").Value > 0 Or Not IsDBNull(rsLocal.Fields("data_exportacao_contabil").Value), True, False)
+            ' Every instalment row is checked, as in IsFaturaBloqueada: any paid or exported one
+            ' blocks the invoice. When the query returns an error no Return runs, so the function
+            ' yields False, the Boolean default.
+            While Not rsLocal.EOF
+                If rsLocal.Fields("valor_pago").Value > 0 Or Not IsDBNull(rsLocal.Fields("data_exportacao_contabil").Value) Then Return True
+                rsLocal.MoveNext()
+            End While
         End If
     End Function
 

@@ -44,6 +44,11 @@ Public Class BoletosTests
         Dim linhas() As String = File.ReadAllLines(remessa)
         Assert.Equal(banco, If(linhas(0).StartsWith("01"), Mid(linhas(0), 77, 3), Left(linhas(0), 3)))
         Assert.Contains(linhas, Function(l) l.Contains(Mid(nn, 5, 8)) AndAlso l.Contains("000042011") AndAlso l.Contains(valorRemessa))
+        ' BNB: registros de 400 posições, e o número da remessa no cabeçalho.
+        If banco = "004" Then
+            Assert.All(linhas, Sub(l) Assert.Equal(400, l.Length))
+            Assert.Equal("001", Mid(linhas(0), 392, 3))
+        End If
 
         ' Retorno: a parcela 1 liquidada (06) com R$ 941,50 em 12/03/2025, a parcela 2 rejeitada (03).
         Dim campoNN = Function(n As String) Left(n.Replace("/", "").Replace("-", ""), 17)
@@ -145,7 +150,7 @@ Public Class BoletosTests
         ExecutarSql("INSERT INTO faturas_det (id_fatura, id_parcela, id_sub_parcela, valor_parcela, data_vencimento) VALUES (42, 1, 1, 1000, '2025-03-10'), (42, 2, 1, 1000, '2025-04-10')")
         ExecutarSql("INSERT INTO configuracoes (nome, tipo, valor) VALUES ('boleto.numeroBanco', 'String', ?), ('boleto.carteira', 'String', ?), " &
                     "('boleto.cedente.agencia', 'String', '1234'), ('boleto.cedente.agenciaDigito', 'String', '5'), ('boleto.cedente.contaCorrente', 'String', ?), " &
-                    "('boleto.cedente.contaCorrenteDigito', 'String', '6'), ('boleto.convenio', 'String', '1234567'), ('boleto.cedente.codigo', 'String', '1234567')", banco, carteira, conta)
+                    "('boleto.cedente.contaCorrenteDigito', 'String', '6'), ('boleto.convenio', 'String', '1234567'), ('boleto.cedente.codigo', 'String', '1234567'), ('boleto.codigoUsuario', 'String', 'FAT001')", banco, carteira, conta)
     End Sub
 
     ''' <summary>Uma linha de arquivo CNAB: espaços com cada valor na sua posição (1-based).</summary>

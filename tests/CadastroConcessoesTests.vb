@@ -29,4 +29,21 @@ Public Class CadastroConcessoesTests
         FecharJanelas()
     End Sub
 
+    <Fact>
+    Public Sub ExcluirRemoveSoAConcessaoCarregadaDepoisDoSim()
+        PrepararBanco()
+        ExecutarSql("INSERT INTO concessoes (contrato, codigo_ons, descricao) VALUES ('012/2001', 4001, 'LT Norte'), ('013/2002', 4002, 'LT Sul')")
+        Dim frm As New frmCadastroConcessoes
+        frm.Show()
+        frm.txtCodigo.Text = "2"
+        Teclar(frm.txtCodigo, Keys.Enter)
+        Assert.Equal({"Tem certeza de que deseja excluir a concessão selecionada?" & vbNewLine & vbNewLine & "Esta operação não possui retorno."},
+                     ResponderMensagens(Sub() frm.btExcluir.PerformClick(), DialogResult.No))
+        Assert.Equal(2L, ConsultarValor("SELECT COUNT(*) FROM concessoes"))
+        Assert.Equal("Concessão excluída com sucesso!", ResponderMensagens(Sub() frm.btExcluir.PerformClick(), DialogResult.Yes).Last())
+        Assert.Equal("LT Norte", ConsultarValor("SELECT GROUP_CONCAT(descricao) FROM concessoes"))
+        Assert.Equal({"", ""}, {frm.txtCodigoPrincipal.Text, frm.txtDescricao.Text})
+        FecharJanelas()
+    End Sub
+
 End Class

@@ -93,6 +93,10 @@ Public Class CadastroFaturasTests
         Dim grade = Pesquisar("teste 02/2024", False)
         Assert.Equal({"000001", "01", "Usuária Teste S.A.", "1.000,00", "Não"}, {0, 1, 6, 8, 17}.Select(Function(i) grade.Rows(0).Cells(i).Value.ToString))
         Assert.Equal(1, grade.RowCount)
+        ' Uma busca sem resultado não deixa a anterior na grade.
+        grade = Pesquisar("zeta", False)
+        Assert.Equal(0, grade.RowCount)
+        Assert.Equal("0 registro(s) encontrado(s).", Application.OpenForms.OfType(Of frmPesquisaSimples)().Single().labelQtdeRegistros.Text)
         FecharJanelas()
     End Sub
 

@@ -28,6 +28,20 @@ Public Class CancelamentosTests
     End Sub
 
     <Fact>
+    Public Sub ParcelaPosteriorPagaOuContabilizadaBloqueiaOCancelamento()
+        PrepararFatura()
+        Dim frm As New frmCancelamentoFatura
+        frm.Show()
+        frm.txtIdFatura.Text = "1"
+        For Each marca As String In {"valor_pago = 500", "valor_pago = 0, data_exportacao_contabil = NOW()"}
+            ExecutarSql("UPDATE faturas_det SET " & marca & " WHERE id_parcela = 2")
+            Assert.Equal({"A fatura informada possui bloqueios e não pode ser cancelada!"}, ResponderMensagens(Sub() Teclar(frm.txtIdFatura, Keys.Enter)))
+            Assert.True(frm.chkParcelasBloqueadas.Checked And Not frm.btCancelar.Enabled)
+        Next
+        FecharJanelas()
+    End Sub
+
+    <Fact>
     Public Sub CancelarBaixa()
         PrepararFatura()
         ExecutarSql("UPDATE faturas_det SET valor_pago = 500, valor_retido = 5, data_pagamento = '2024-03-15', metodo_baixa = 'Manual', data_exportacao_contabil = IF(id_parcela = 1, NOW(), NULL)")

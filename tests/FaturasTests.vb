@@ -121,6 +121,17 @@ Public Class FaturasTests
     End Sub
 
     <Fact>
+    Public Sub EnviarSelecionadaPedeUmaFaturaSelecionada()
+        PrepararFaturas()
+        Dim frm = ListarFatura1()
+        frm.rbEnviarSelecionada.Checked = True
+        Assert.Equal({"Selecione a fatura que deseja enviar!"}, ResponderMensagens(Sub() frm.btExecutar.PerformClick()))
+        frm.lvFaturas.Items(0).Selected = True
+        Assert.StartsWith("A fatura selecionada será enviada", ResponderMensagens(Sub() frm.btExecutar.PerformClick(), DialogResult.No).Single())
+        FecharJanelas()
+    End Sub
+
+    <Fact>
     Public Sub ExportarFaturasParaDisco()
         PrepararFaturas()
         Dim pasta As String = Path.Combine(Path.GetTempPath(), "fatt-exportacao-" & Guid.NewGuid().ToString("N"))

@@ -58,6 +58,24 @@ Public Class IntegracaoTests
     End Sub
 
     <Fact>
+    Public Sub EstornoComOPrimeiroContratoListaSoAsFaturasDele()
+        PrepararFaturasExportadas()
+        ExecutarSql("INSERT INTO concessoes (id, contrato) VALUES (1, '001/2001'), (2, '002/2002')")
+        ExecutarSql("UPDATE faturas SET id_concessao = IF(id_fatura = 1, 1, 2)")
+        Dim contabil As New frmIntegracaoContabilidadeRmEstorno
+        ResponderMensagens(Sub() contabil.Show(New Form))
+        contabil.cbContratoConcessao.SelectedIndex = 1
+        ResponderMensagens(Sub() contabil.btAnalisar.PerformClick())
+        Assert.Equal(1, contabil.listLanctos.Items.Count)
+        Dim financeiro As New frmIntegracaoFinanceiroRmEstorno
+        ResponderMensagens(Sub() financeiro.Show(New Form))
+        financeiro.cbContratoConcessao.SelectedIndex = 1
+        ResponderMensagens(Sub() financeiro.btAnalisar.PerformClick())
+        Assert.Equal(1, financeiro.listLanctos.Items.Count)
+        FecharJanelas()
+    End Sub
+
+    <Fact>
     Public Sub LimparTabelasApagaSoAsMarcadas()
         PrepararFaturasExportadas()
         ExecutarSql("INSERT INTO `" & Prefixo & "`.clientes (codigo_ons, razao_social) VALUES (10, 'Cliente')")

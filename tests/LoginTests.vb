@@ -41,6 +41,7 @@ Public Class LoginTests
                 Assert.Equal(0, usuario.id)
                 Assert.Equal("Total", usuario.tipoAcesso)
                 Assert.Equal(BancoEmpresa, strBancoDados)
+                Assert.Equal(BancoEmpresa, strNomeEmpresa)
                 Assert.Equal("fatt", mySqlPassWord)
                 Dim principal = Application.OpenForms.OfType(Of frmPrincipal)().Single()
                 Assert.Contains("Empresa Demonstração Transmissora S.A.", principal.Text)
@@ -48,7 +49,11 @@ Public Class LoginTests
 
                 principal.MenuFerramentasTrocarUsuario.PerformClick()
                 Assert.Empty(Application.OpenForms.OfType(Of frmPrincipal)())
-                Assert.True(Application.OpenForms.OfType(Of frmLogin)().Single().Visible)
+                Dim login = Application.OpenForms.OfType(Of frmLogin)().Single()
+                Assert.True(login.Visible)
+                Assert.Contains(BancoEmpresa, login.cmbEmpresas.Items.Cast(Of String)())
+                ' A saída fica no banco da empresa, como a entrada.
+                Assert.Equal("Entrou no sistema. Saiu do sistema.", ConsultarValor("SELECT GROUP_CONCAT(descricao ORDER BY `data`, descricao SEPARATOR ' ') FROM rastreamento"))
             End Sub)
     End Sub
 
