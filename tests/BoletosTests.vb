@@ -148,7 +148,7 @@ Public Class BoletosTests
         ExecutarSql("INSERT INTO clientes_contatos (id_cliente, id_contato, tipo) VALUES (1234, 1, 'DOC')")
         ExecutarSql("INSERT INTO faturas (id_fatura, id_concessao, codigo_ons, data_emissao) VALUES (42, 1, 1234, '2025-02-20')")
         ExecutarSql("INSERT INTO faturas_det (id_fatura, id_parcela, id_sub_parcela, valor_parcela, data_vencimento) VALUES (42, 1, 1, 1000, '2025-03-10'), (42, 2, 1, 1000, '2025-04-10')")
-        ExecutarSql("INSERT INTO configuracoes (nome, tipo, valor) VALUES ('boleto.numeroBanco', 'String', ?), ('boleto.carteira', 'String', ?), " &
+        ExecutarSql("REPLACE INTO configuracoes (nome, tipo, valor) VALUES ('boleto.numeroBanco', 'String', ?), ('boleto.carteira', 'String', ?), " &
                     "('boleto.cedente.agencia', 'String', '1234'), ('boleto.cedente.agenciaDigito', 'String', '5'), ('boleto.cedente.contaCorrente', 'String', ?), " &
                     "('boleto.cedente.contaCorrenteDigito', 'String', '6'), ('boleto.convenio', 'String', '1234567'), ('boleto.cedente.codigo', 'String', '1234567'), ('boleto.codigoUsuario', 'String', 'FAT001')", banco, carteira, conta)
     End Sub

@@ -36,6 +36,26 @@ Public Class ConfiguracoesTests
         FecharJanelas()
     End Sub
 
+    ''' <summary>Os parâmetros da semente da empresa que os trabalhos leem sem valor padrão se alteram na tela.</summary>
+    <Fact>
+    Public Sub ParametrosDaSementeAlteradosPelaTela()
+        PrepararBanco()
+        ExecutarSql("INSERT INTO configuracoes (nome, tipo, valor) VALUES ('integracao.financeiro', 'Boolean', 'True')")
+        Dim principal As New frmPrincipal
+        ResponderMensagens(Sub() principal.Show())
+        Assert.Equal({"A integração com o sistema ESGF não está disponível!"}, ResponderMensagens(Sub() principal.MenuIntegracaoRmFluxusEstorno.PerformClick()))
+
+        Dim frm As New frmConfiguracoes
+        frm.txtLocalizar.Text = "."
+        frm.Show()
+        Gravar(frm, "integracao.financeiro.rm", "True")
+        Gravar(frm, "boleto.numeroBanco", "237")
+        principal.MenuIntegracaoRmFluxusLancamento.PerformClick()
+        Assert.Single(Application.OpenForms.OfType(Of frmIntegracaoFinanceiroRmLancto)())
+        Assert.Equal("237", GetConfig("boleto.numeroBanco"))
+        FecharJanelas()
+    End Sub
+
     <Fact>
     Public Sub ProxyGravadoNoRegistroEVoltaParaATela()
         Dim chave As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\CalvaBex\" & nomeSistema & "\Proxy")

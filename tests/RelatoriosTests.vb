@@ -110,7 +110,7 @@ Public Class RelatoriosTests
     <Fact>
     Public Sub BoletoImpressoEmPdf()
         PrepararBanco()
-        ExecutarSql("INSERT INTO configuracoes (nome, tipo, valor) VALUES ('boleto.ativo', 'Boolean', 'True'), ('boleto.instrucao', 'String', 'Não receber após o vencimento'), ('fatura.urlLogotipo', 'String', '/etc/hostname')")
+        ExecutarSql("REPLACE INTO configuracoes (nome, tipo, valor) VALUES ('boleto.ativo', 'Boolean', 'True'), ('boleto.instrucao', 'String', 'Não receber após o vencimento'), ('fatura.urlLogotipo', 'String', '/etc/hostname')")
         ExecutarSql("INSERT INTO concessoes (id, contrato) VALUES (1, 'CT-0001')")
         ExecutarSql("INSERT INTO clientes (codigo_ons, razao_social) VALUES (10, 'Alfa')")
         ExecutarSql("INSERT INTO contatos (id, nome) VALUES (1, 'Contato')")

@@ -86,3 +86,41 @@ INSERT IGNORE INTO `cod_uf_municipio` (`cod_municipio`, `nome_municipio`, `uf`, 
 -- devolve "").
 INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES
   ('boleto.sequencialRemessa', 'Número Inteiro', '0', '0', 'Número do último arquivo de remessa de boletos.', 0);
+
+-- Parâmetros que os trabalhos leem sem valor padrão e que nada cria: Ferramentas → Configurações
+-- só altera linhas que existem. Vazios até que o usuário os informe (boleto.numeroBanco vazio
+-- é o banco 000, sem boletos); cada remessa grava o valor como está, no tamanho que o banco pede.
+INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES
+  ('boleto.numeroBanco', 'String', '', '', 'Código do banco dos boletos, 3 dígitos: 001, 004, 033, 104, 237 ou 341.', 0),
+  ('boleto.cedente.agencia', 'String', '', '', 'Agência do cedente, sem o dígito (4 posições; completada com zeros até 5 no Banco do Brasil, no Bradesco e na Caixa).', 0),
+  ('boleto.cedente.agenciaDigito', 'String', '', '', 'Dígito da agência do cedente (1 posição).', 0),
+  ('boleto.cedente.contaCorrente', 'String', '', '', 'Conta corrente do cedente, sem o dígito (Banco do Nordeste 7 posições, Itaú 5, Santander 9; completada com zeros no Banco do Brasil e no Bradesco).', 0),
+  ('boleto.cedente.contaCorrenteDigito', 'String', '', '', 'Dígito da conta corrente do cedente (1 posição).', 0),
+  ('boleto.cedente.codigo', 'String', '', '', 'Código do cedente (Caixa e Santander).', 0),
+  ('boleto.cedente.codigoTransmissao', 'String', '', '', 'Santander: código de transmissão da remessa (15 posições).', 0),
+  ('boleto.cedente.contaCobranca', 'String', '', '', 'Santander: conta cobrança do cedente, sem o dígito (9 posições).', 0),
+  ('boleto.cedente.contaCobrancaDigito', 'String', '', '', 'Santander: dígito da conta cobrança (1 posição).', 0),
+  ('boleto.tipoCobranca', 'String', '', '', 'Santander: tipo de cobrança do segmento P (1 posição).', 0),
+  ('boleto.carteira', 'String', '', '', 'Carteira de cobrança.', 0),
+  ('boleto.carteiraSub', 'String', '', '', 'Itaú: número da carteira no registro de detalhe (com boleto.carteira, 4 posições).', 0),
+  ('boleto.carteira.variacao', 'String', '', '', 'Banco do Brasil: variação da carteira.', 0),
+  ('boleto.convenio', 'String', '', '', 'Banco do Brasil: número do convênio.', 0),
+  ('boleto.codigoEmpresa', 'String', '', '', 'Bradesco: código da empresa (completado com zeros até 20 posições).', 0),
+  ('boleto.codigoUsuario', 'String', '', '', 'Banco do Nordeste: identificação do sistema no cabeçalho da remessa (6 posições).', 0),
+  ('boleto.codigoBaixaDevolucao', 'Número Inteiro', '2', '2', 'Santander: código de baixa/devolução.', 0),
+  ('boleto.instrucao', 'String', '', '', 'Instrução impressa no boleto.', 0),
+  ('boleto.caminhoBoletos', 'String', '', '', 'Pasta ou endereço dos boletos em PDF, para os links das faturas.', 0),
+  ('integracao.financeiro.rm', 'Boolean', 'False', 'False', 'Integração financeira com o RM Fluxus (Lançamento e Estorno).', 0),
+  ('AutoUpdate.RemotePath', 'String', '', '', 'Pasta das atualizações na rede.', 0),
+  ('fatura.urlLogotipo', 'String', '', '', 'Arquivo ou endereço do logotipo da fatura.', 0),
+  ('fatura.avc.historicoFaturamento', 'String', '', '', 'Histórico das faturas do AVC (HTML; [contrato] [avc_numero] [avc_data] [mes_fatura] [ano_fatura]).', 0),
+  ('fatura.avc.historicoFaturamento.pisCofins', 'String', '', '', 'Texto somado ao histórico das faturas do AVC com PIS/COFINS.', 0),
+  ('fatura.avc.historicoFaturamento.notaFiscal', 'String', '', '', 'Texto somado ao histórico das faturas do AVC sobre a nota fiscal.', 0),
+  ('fatura.cct.historicoFaturamento', 'String', '', '', 'Histórico das faturas de CCT sem histórico próprio (HTML).', 0),
+  ('fatura.cci.historicoFaturamento', 'String', '', '', 'Histórico das faturas de CCI sem histórico próprio (HTML).', 0),
+  ('fatura.juros.historicoFaturamento', 'String', '', '', 'Histórico das faturas de juros (HTML; [juros_id_fatura_ref] [juros_id_parcela_ref] [juros_id_sub_parcela_ref]).', 0),
+  ('fatura.avulsa.historicoFaturamento', 'String', '', '', 'Histórico das faturas avulsas (HTML).', 0),
+  ('sistema.email.mensagemCorpo', 'String', '', '', 'Corpo do e-mail da fatura (HTML; [periodo]).', 0),
+  ('sistema.nfe.mensagemIcmsDentroEstado', 'String', '', '', 'Mensagem de ICMS da NF-e dentro do estado ([campo] ou [campo,máscara] da fatura).', 0),
+  ('sistema.nfe.mensagemIcmsForaEstado', 'String', '', '', 'Mensagem de ICMS da NF-e fora do estado ([campo] ou [campo,máscara] da fatura).', 0),
+  ('sistema.nfe.natOp.v3.10', 'String', '', '', 'Campos do registro B entre cUF e série no leiaute 3.10.', 0);
