@@ -61,6 +61,11 @@ Public Module Apoio
         End Using
     End Function
 
+    ''' <summary>Grava um parâmetro em `configuracoes` do banco da empresa (cria ou substitui a linha).</summary>
+    Public Sub Configurar(ByVal nome As String, ByVal tipo As String, ByVal valor As String)
+        ExecutarSql("REPLACE INTO configuracoes (nome, tipo, valor) VALUES (?, ?, ?)", nome, tipo, valor)
+    End Sub
+
     ''' <summary>O primeiro valor da primeira linha (Nothing sem linhas).</summary>
     Public Function ConsultarValor(ByVal sql As String, ByVal ParamArray valores() As Object) As Object
         Using cn As New MySqlConnection(ConexaoTeste & ";Database=" & BancoEmpresa)

@@ -40,7 +40,7 @@ Public Class ConfiguracoesTests
     <Fact>
     Public Sub ParametrosDaSementeAlteradosPelaTela()
         PrepararBanco()
-        ExecutarSql("INSERT INTO configuracoes (nome, tipo, valor) VALUES ('integracao.financeiro', 'Boolean', 'True')")
+        Configurar("integracao.financeiro", "Boolean", "True")
         Dim principal As New frmPrincipal
         ResponderMensagens(Sub() principal.Show())
         Assert.Equal({"A integração com o sistema ESGF não está disponível!"}, ResponderMensagens(Sub() principal.MenuIntegracaoRmFluxusEstorno.PerformClick()))

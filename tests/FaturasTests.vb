@@ -21,10 +21,6 @@ Public Class FaturasTests
         ExecutarSql("INSERT INTO faturas_det (id_fatura, id_parcela, valor_parcela, data_vencimento, data_pagamento) VALUES (1, 1, 1500.25, '2024-04-15', NULL), (2, 1, 900, '2024-04-15', '2024-04-15')")
     End Sub
 
-    Private Sub Configurar(ByVal nome As String, ByVal tipo As String, ByVal valor As String)
-        ExecutarSql("REPLACE INTO configuracoes (nome, tipo, valor) VALUES (?, ?, ?)", nome, tipo, valor)
-    End Sub
-
     ' Abre Faturas → Visualizar/Enviar e lista a fatura 1.
     Private Function ListarFatura1() As frmFaturasHtml
         Dim frm As New frmFaturasHtml

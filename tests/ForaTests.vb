@@ -19,7 +19,7 @@ Public Class ForaTests
     Public Sub VerificacaoNaRede(ByVal versao As String, ByVal oferece As Boolean)
         PrepararBanco()
         Dim pasta As String = PastaNova()
-        ExecutarSql("REPLACE INTO configuracoes (nome, tipo, valor, valor_padrao, descricao, acesso) VALUES ('AutoUpdate.RemotePath', 'String', ?, '', '', 0)", pasta)
+        Configurar("AutoUpdate.RemotePath", "String", pasta)
         Directory.CreateDirectory(Path.Combine(pasta, "FatT"))
         If versao = "=" Then versao = GetType(frmPrincipal).Assembly.GetName().Version.ToString()
         If versao IsNot Nothing Then File.WriteAllText(Path.Combine(pasta, "FatT", "version.dat"), versao)

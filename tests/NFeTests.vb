@@ -11,10 +11,6 @@ Public Class NFeTests
     Private Const Chave As String = "52240312345678000195550010000000071000000071"
     Private ReadOnly XmlExemplo As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "NFeExemplo.xml")
 
-    Private Sub Configurar(ByVal nome As String, ByVal tipo As String, ByVal valor As String)
-        ExecutarSql("REPLACE INTO configuracoes (nome, tipo, valor) VALUES (?, ?, ?)", nome, tipo, valor)
-    End Sub
-
     ' Cliente 1234 (CNPJ válido, IE "ISENTO") e a fatura 7 (AVC, 03/2024) com uma parcela.
     Private Sub PrepararFatura()
         PrepararBanco()
