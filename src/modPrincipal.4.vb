@@ -651,8 +651,8 @@ Partial Module modPrincipal
                                 strMsgDadosPagto &= rsMsgFatura.Fields("valor").Value & IIf(rsMsgFatura.AbsolutePosition < rsMsgFatura.RecordCount, "<BR>", "")
                                 rsMsgFatura.MoveNext()
                             Loop
-                            strMsgFatura = Replace(strMsgFatura, "[SISTEMA.MENSAGEM_DADOS_PAGAMENTO]", strMsgDadosPagto)
                     End Select
+                    strMsgFatura = Replace(strMsgFatura, "[SISTEMA.MENSAGEM_DADOS_PAGAMENTO]", strMsgDadosPagto)
 
                     Return strMsgFatura
 

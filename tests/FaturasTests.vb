@@ -49,6 +49,31 @@ Public Class FaturasTests
         FecharJanelas()
     End Sub
 
+    ''' <summary>
+    ''' Ferramentas → Configurações das Faturas → Dados para Pagamento → AVC lista as linhas da
+    ''' semente; a linha 1 entra na fatura do AVC e a avulsa, sem linhas, não fica com o marcador.
+    ''' </summary>
+    <Fact>
+    Public Sub DadosParaPagamentoNaFatura()
+        PrepararFaturas()
+        ExecutarSql("INSERT INTO faturas (id_fatura, id_concessao, codigo_ons, tipo_fatura, mes_fatura, ano_fatura, data_emissao, avc_numero, avc_data) VALUES " &
+                    "(3, 1, 1234, 'avc', 3, 2024, '2024-04-01', '100', '2024-04-01'), (4, 1, 1234, 'avulsa', 3, 2024, '2024-04-01', NULL, NULL)")
+        ExecutarSql("INSERT INTO faturas_det (id_fatura, id_parcela, valor_parcela, data_vencimento) VALUES (3, 1, 100, '2024-04-15'), (4, 1, 100, '2024-04-15')")
+        Dim principal As New frmPrincipal
+        ResponderMensagens(Sub() principal.Show())
+        principal.MenuFerramentasConfiguracoesFaturasDadosPagamentoAvc.PerformClick()
+        Dim frm = Application.OpenForms.OfType(Of frmConfiguracoes)().Single()
+        Assert.Equal({"fatura.avc.dadosPagamento.linha1", "fatura.avc.dadosPagamento.linha2", "fatura.avc.dadosPagamento.linha3"},
+                     frm.lvParametros.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+
+        frm.lvParametros.Items(0).Selected = True
+        frm.txtValor.Text = "Banco 237 - Agência 1234 - Conta 56789-0"
+        ResponderMensagens(Sub() frm.btSalvar.PerformClick())
+        Assert.Contains("<b>Dados para Pagamento</b><br>Banco 237 - Agência 1234 - Conta 56789-0</td>", GetFaturaHtml(3, GetLogotipoFatura()))
+        Assert.DoesNotContain("[SISTEMA.MENSAGEM_DADOS_PAGAMENTO]", GetFaturaHtml(4, GetLogotipoFatura()))
+        FecharJanelas()
+    End Sub
+
     <Fact>
     Public Sub PesquisarPorCompetenciaConcessaoTipoEEnviadas()
         PrepararFaturas()

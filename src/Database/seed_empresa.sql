@@ -31,8 +31,8 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
 INSERT IGNORE INTO `contas_email` (`id`, `nome_remetente`, `email_remetente`, `smtp_host`, `smtp_port`, `smtp_user`, `smtp_pass`, `enable_ssl`, `conta_padrao`) VALUES
   (1, 'Faturamento', 'faturamento@localhost', '127.0.0.1', 2525, '', '', 0, 1);
 
--- Modelo da fatura em HTML que GetFaturaHtml preenche (parcelas 1 a 3, total, histórico;
--- sem os dados de pagamento, que ficariam como marcador quando não há linhas configuradas).
+-- Modelo da fatura em HTML que GetFaturaHtml preenche (parcelas 1 a 3, total, histórico e
+-- dados para pagamento).
 INSERT IGNORE INTO `modelo_fatura_html` (`modelo`, `conteudo`) VALUES ('fatura_end_entrega',
 '<html><head><meta charset="utf-8"><title>Fatura [CABECALHO.COD_FATURA, ''000000'']</title></head><body>
 <table width="700" border="1" cellpadding="4" cellspacing="0">
@@ -54,6 +54,7 @@ Fatura [CABECALHO.COD_FATURA, ''000000''] - Competência [CABECALHO.MESANO] - Em
 </table>Valor por extenso: [SISTEMA.VALOR_EXTENSO]</td></tr>
 [TABLE_NOTA_FISCAL_ELETRONICA]
 <tr><td><b>Histórico</b><br>[SISTEMA.MENSAGEM_HISTORICO_FATURAMENTO]</td></tr>
+<tr><td><b>Dados para Pagamento</b><br>[SISTEMA.MENSAGEM_DADOS_PAGAMENTO]</td></tr>
 </table></body></html>');
 
 -- Baixa de parcelas (BaixarParcela) lê estes parâmetros sem valor padrão (Número Real, vírgula
@@ -93,9 +94,9 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
 INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `descricao`, `acesso`) VALUES
   ('boleto.numeroBanco', 'String', '', '', 'Código do banco dos boletos, 3 dígitos: 001, 004, 033, 104, 237 ou 341.', 0),
   ('boleto.cedente.agencia', 'String', '', '', 'Agência do cedente, sem o dígito (4 posições; completada com zeros até 5 no Banco do Brasil, no Bradesco e na Caixa).', 0),
-  ('boleto.cedente.agenciaDigito', 'String', '', '', 'Dígito da agência do cedente (1 posição).', 0),
+  ('boleto.cedente.agenciaDigito', 'String', ' ', ' ', 'Dígito da agência do cedente (1 posição).', 0),
   ('boleto.cedente.contaCorrente', 'String', '', '', 'Conta corrente do cedente, sem o dígito (Banco do Nordeste 7 posições, Itaú 5, Santander 9; completada com zeros no Banco do Brasil e no Bradesco).', 0),
-  ('boleto.cedente.contaCorrenteDigito', 'String', '', '', 'Dígito da conta corrente do cedente (1 posição).', 0),
+  ('boleto.cedente.contaCorrenteDigito', 'String', ' ', ' ', 'Dígito da conta corrente do cedente (1 posição).', 0),
   ('boleto.cedente.codigo', 'String', '', '', 'Código do cedente (Caixa e Santander).', 0),
   ('boleto.cedente.codigoTransmissao', 'String', '', '', 'Santander: código de transmissão da remessa (15 posições).', 0),
   ('boleto.cedente.contaCobranca', 'String', '', '', 'Santander: conta cobrança do cedente, sem o dígito (9 posições).', 0),
@@ -123,4 +124,26 @@ INSERT IGNORE INTO `configuracoes` (`nome`, `tipo`, `valor`, `valor_padrao`, `de
   ('sistema.email.mensagemCorpo', 'String', '', '', 'Corpo do e-mail da fatura (HTML; [periodo]).', 0),
   ('sistema.nfe.mensagemIcmsDentroEstado', 'String', '', '', 'Mensagem de ICMS da NF-e dentro do estado ([campo] ou [campo,máscara] da fatura).', 0),
   ('sistema.nfe.mensagemIcmsForaEstado', 'String', '', '', 'Mensagem de ICMS da NF-e fora do estado ([campo] ou [campo,máscara] da fatura).', 0),
-  ('sistema.nfe.natOp.v3.10', 'String', '', '', 'Campos do registro B entre cUF e série no leiaute 3.10.', 0);
+  ('sistema.nfe.natOp.v3.10', 'String', '', '', 'Campos do registro B entre cUF e série no leiaute 3.10.', 0),
+  ('fatura.avc.dadosPagamento.linha1', 'String', '', '', 'Dados para pagamento das faturas do AVC, linha 1 (as linhas vazias ficam de fora).', 0),
+  ('fatura.avc.dadosPagamento.linha2', 'String', '', '', 'Dados para pagamento das faturas do AVC, linha 2 (as linhas vazias ficam de fora).', 0),
+  ('fatura.avc.dadosPagamento.linha3', 'String', '', '', 'Dados para pagamento das faturas do AVC, linha 3 (as linhas vazias ficam de fora).', 0),
+  ('fatura.cct.dadosPagamento.linha1', 'String', '', '', 'Dados para pagamento das faturas de CCT, linha 1 (as linhas vazias ficam de fora).', 0),
+  ('fatura.cct.dadosPagamento.linha2', 'String', '', '', 'Dados para pagamento das faturas de CCT, linha 2 (as linhas vazias ficam de fora).', 0),
+  ('fatura.cct.dadosPagamento.linha3', 'String', '', '', 'Dados para pagamento das faturas de CCT, linha 3 (as linhas vazias ficam de fora).', 0),
+  ('fatura.cci.dadosPagamento.linha1', 'String', '', '', 'Dados para pagamento das faturas de CCI, linha 1 (as linhas vazias ficam de fora).', 0),
+  ('fatura.cci.dadosPagamento.linha2', 'String', '', '', 'Dados para pagamento das faturas de CCI, linha 2 (as linhas vazias ficam de fora).', 0),
+  ('fatura.cci.dadosPagamento.linha3', 'String', '', '', 'Dados para pagamento das faturas de CCI, linha 3 (as linhas vazias ficam de fora).', 0),
+  ('fatura.juros.dadosPagamento.linha1', 'String', '', '', 'Dados para pagamento das faturas de juros, linha 1 (as linhas vazias ficam de fora).', 0),
+  ('fatura.juros.dadosPagamento.linha2', 'String', '', '', 'Dados para pagamento das faturas de juros, linha 2 (as linhas vazias ficam de fora).', 0),
+  ('fatura.juros.dadosPagamento.linha3', 'String', '', '', 'Dados para pagamento das faturas de juros, linha 3 (as linhas vazias ficam de fora).', 0),
+  ('fatura.avulsa.dadosPagamento.linha1', 'String', '', '', 'Dados para pagamento das faturas avulsas, linha 1 (as linhas vazias ficam de fora).', 0),
+  ('fatura.avulsa.dadosPagamento.linha2', 'String', '', '', 'Dados para pagamento das faturas avulsas, linha 2 (as linhas vazias ficam de fora).', 0),
+  ('fatura.avulsa.dadosPagamento.linha3', 'String', '', '', 'Dados para pagamento das faturas avulsas, linha 3 (as linhas vazias ficam de fora).', 0),
+  ('fatura.gerarCnpjTxt', 'Boolean', 'False', 'False', 'Gera o CNPJ.TXT nas pastas de exportação das faturas.', 0),
+  ('sistema.email.assunto', 'String', 'Fatura [fatura] - [razao_social]', 'Fatura [fatura] - [razao_social]', 'Assunto do e-mail da fatura ([fatura] [periodo] [razao_social]).', 0),
+  ('sistema.nfe.serieDocumentoFiscal', 'Número Inteiro', '0', '0', 'Série da NF-e.', 0),
+  ('sistema.nfe.identificacaoAmbiente', 'Número Inteiro', '1', '1', 'Ambiente da NF-e (1 = produção, 2 = homologação).', 0),
+  ('contabilizacao.contaBancaria', 'String', '110110200', '110110200', 'Conta Caixa (modelo RM) que antecede a conta contábil de cada banco (9 dígitos com a máscara padrão).', 0),
+  ('contabilizacao.mascara', 'String', '####,#,##,##,##,#,###', '####,#,##,##,##,#,###', 'Máscara da conta contábil completa (conta Caixa + conta do banco; altere junto com as outras duas).', 0),
+  ('contabilizacao.mascaraEmpresa', 'String', '##,#,###', '##,#,###', 'Máscara da conta contábil de cada banco no Cadastro de Bancos.', 0);
