@@ -40,7 +40,7 @@ Public Class BarcodeCode128C
         Dim vLargura, vAltura As Integer
         Dim i As Integer
         vRepresentacao = GetRepresentacao(strCodigo)
-        If vRepresentacao = "" Then Throw New Exception("O código não pode estar em branco!")
+        If strCodigo = "" Then Throw New Exception("O código não pode estar em branco!")
 
         ' Image size is margins plus the module widths. For code "12": START (11) + "12" (11) +
         ' check "14" (11) + STOP (13) = 46 modules. With the defaults that is 5 + 46*2 + 5 = 102
@@ -61,14 +61,18 @@ Public Class BarcodeCode128C
 
         ' Fills the whole image white first so the margins and spaces are white rather than left
         ' as the bitmap's initial transparent pixels.
-        vBrush.FillRectangle(New SolidBrush(Color.White), 0, 0, BMP.Width, BMP.Height)
+        Using vFundo As New SolidBrush(Color.White)
+            vBrush.FillRectangle(vFundo, 0, 0, BMP.Width, BMP.Height)
+        End Using
 
         ' Widths alternate bar and space. Every data symbol has six widths, an even count, so each
         ' one starts on a black bar without resetting the colour. STOP has seven, so the image
         ' ends on a bar.
         For i = 1 To vRepresentacao.Length
             espessura = intLargura * CDbl(Mid(vRepresentacao, i, 1))
-            vBrush.FillRectangle(New SolidBrush(vCor), New Rectangle(posx, intMargemSuperior, espessura, intAltura))
+            Using vBarra As New SolidBrush(vCor)
+                vBrush.FillRectangle(vBarra, New Rectangle(posx, intMargemSuperior, espessura, intAltura))
+            End Using
 
             If vCor = Color.Black Then
                 vCor = Color.White
@@ -78,6 +82,7 @@ Public Class BarcodeCode128C
             posx += espessura
         Next
 
+        vBrush.Dispose()
         Return BMP
 L0:
         Return Nothing
@@ -95,7 +100,11 @@ L0:
         vLength = Len(pDados)
         ' Set C encodes two digits per symbol, so the code is read in pairs from the left.
         For w = 1 To vLength Step 2
-            vResult &= GetSimbolo(Mid(pDados, w, 2))
+            If w = vLength Then
+                vResult &= GetSimbolo("100") & GetSimbolo(Format(16 + CInt(Mid(pDados, w, 1)), "00"))
+            Else
+                vResult &= GetSimbolo(Mid(pDados, w, 2))
+            End If
         Next w
         ' The check symbol goes after the data and before STOP. Its value is looked up in the same
         ' table as the digit pairs.
@@ -231,7 +240,11 @@ L0:
         Dim i As Integer = Len(pDados)
 
         For vPos As Integer = 1 To i Step 2
-            vSum += w * CDbl(Mid(pDados, vPos, 2))
+            If vPos = i Then
+                vSum += w * 100 + (w + 1) * (16 + CDbl(Mid(pDados, vPos, 1)))
+            Else
+                vSum += w * CDbl(Mid(pDados, vPos, 2))
+            End If
             w += 1
         Next vPos
 
