@@ -318,7 +318,12 @@ Public Class frmCadastroBancos
                 e.SuppressKeyPress = True
 
                 ' *** Localiza o código informado ***
-                LocalizarBancosCadastro(txtCodigo.Text)
+                Dim intCodigo As Integer
+                If Integer.TryParse(txtCodigo.Text, intCodigo) Then
+                    LocalizarBancosCadastro(intCodigo)
+                Else
+                    txtCodigo.SelectAll()
+                End If
 
             End If
 
