@@ -71,9 +71,9 @@ Public Class frmCadastroConcessoes
             txtContaFatDebAvulsa.Text = "1103201"
             txtContaFatDebPis.Text = "610123001"
             txtContaFatDebCofins.Text = "610123002"
-            ' If the box was checked, this raises CheckedChanged, so the global setting is saved
-            ' as False.
-            chkContabilizarPisCofins.Checked = False
+            ' The check box follows the global setting, so any CheckedChanged raised here saves
+            ' the value it already has.
+            chkContabilizarPisCofins.Checked = GetConfig("contabilizacao.contabilizarPisCofins", False, False, 0)
             txtContaArrecCredRedeBasica.Text = "1103201"
             txtContaArrecCredCct.Text = "1103201"
             txtContaArrecCredCci.Text = "1103201"
