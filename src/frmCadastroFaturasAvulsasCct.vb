@@ -22,9 +22,9 @@ Public Class frmCadastroFaturasAvulsasCct
 
         ' Example: stepping up from 12/Y gives 01/Y, which becomes 01/(Y+1). Stepping down from
         ' 01/Y gives 12/Y, which becomes 12/(Y-1). The day is always reset to 1.
-        If dtpCompetencia.Value.Month = 1 And mesAnterior = 12 Then
+        If dtpCompetencia.Value.Month = 1 And mesAnterior = 12 And anoAtual = anoAnterior Then
             dtpCompetencia.Value = DateSerial(anoAnterior + 1, 1, 1)
-        ElseIf dtpCompetencia.Value.Month = 12 And mesAnterior = 1 Then
+        ElseIf dtpCompetencia.Value.Month = 12 And mesAnterior = 1 And anoAtual = anoAnterior Then
             dtpCompetencia.Value = DateSerial(anoAnterior - 1, 12, 1)
         End If
     End Sub
