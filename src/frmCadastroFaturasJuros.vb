@@ -16,9 +16,9 @@ Public Class frmCadastroFaturasJuros
         anoAnterior = anoAtual
         anoAtual = dtpCompetencia.Value.Year
 
-        If dtpCompetencia.Value.Month = 1 And mesAnterior = 12 Then
+        If dtpCompetencia.Value.Month = 1 And mesAnterior = 12 And anoAtual = anoAnterior Then
             dtpCompetencia.Value = DateSerial(anoAnterior + 1, 1, 1)
-        ElseIf dtpCompetencia.Value.Month = 12 And mesAnterior = 1 Then
+        ElseIf dtpCompetencia.Value.Month = 12 And mesAnterior = 1 And anoAtual = anoAnterior Then
             dtpCompetencia.Value = DateSerial(anoAnterior - 1, 12, 1)
         End If
     End Sub
@@ -64,7 +64,7 @@ Public Class frmCadastroFaturasJuros
                 If dtpDataPagamentoRef.Visible Then
                     dtaPagamentoRef = dtpDataPagamentoRef.Value
                 Else
-                    dtaPagamentoRef = dtpDataVencimento.Value
+                    dtaPagamentoRef = dtpDataVencimento.Value.Date
                 End If
 
                 'Preenchendo o array com as datas de início de competência ... **
@@ -173,6 +173,7 @@ Public Class frmCadastroFaturasJuros
                 LimparCamposRef()
 
         End Select
+        If (rYellow.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rYellow.Close()
         txtCodigoRef.SelectAll()
 
     End Sub
@@ -234,10 +235,15 @@ Public Class frmCadastroFaturasJuros
                     txtRazaoSocial.Text = rYellow.Fields("razao_social").Value.ToString
 
                 Case "-1"   'Nenhum registro foi encontrado com os dados especificados ... **
+                    MsgBox("A parcela especificada não foi encontrada!", MsgBoxStyle.Exclamation)
+                    LimparCamposRef()
 
                 Case Else   'Erro na execução da query ... **
+                    MsgBox("Ocorreu um erro ao consultar a parcela especificada!", MsgBoxStyle.Exclamation)
+                    LimparCamposRef()
 
             End Select
+            If (rYellow.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rYellow.Close()
         Else
             LimparCamposRef()
         End If
@@ -314,6 +320,12 @@ Public Class frmCadastroFaturasJuros
         Dim strSQL As String = ""
         Dim strMsgErro As String = ""
 
+        If txtCodigoRef.Text = "" Or cbParcelas.SelectedIndex = -1 Then
+            MsgBox("Você precisa informar a fatura de referência e selecionar uma parcela!", MsgBoxStyle.Exclamation)
+            txtCodigoRef.Select()
+            Exit Sub
+        End If
+
         'Salvando ou atualizando a fatura de juros ... *
         If txtCodigoPrincipal.Text <> "" Then    'Caso não tenha sido digitada uma nova fatura ... **
             strSQL = "UPDATE `faturas` SET "
@@ -360,6 +372,9 @@ Public Class frmCadastroFaturasJuros
             End If
             txtCodigo.Text = txtCodigoPrincipal.Text
 
+            ' The old line is deleted and the new one inserted in one transaction, so a failed insert
+            ' keeps the old line.
+            Executar("START TRANSACTION", 0)
             strSQL = "DELETE FROM `faturas_det` WHERE `id_fatura` = " & txtCodigo.Text & " "
             Executar(strSQL, 0)
 
@@ -380,6 +395,7 @@ Public Class frmCadastroFaturasJuros
             strSQL += "`data_hora_usuario` = '" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "' "
 
             strMsgErro = Executar(strSQL, 0)
+            Executar(IIf(strMsgErro = "", "COMMIT", "ROLLBACK"), 0)
 
             'Verificando o resultado da query acima ... *
             Select Case strMsgErro
@@ -389,7 +405,7 @@ Public Class frmCadastroFaturasJuros
             End Select
 
             'DANDO A MENSAGEM DE FATURA SALVA COM SUCESSO !!! **
-            MsgBox("Fatura gravada com sucesso!", MsgBoxStyle.Information)
+            If strMsgErro = "" Then MsgBox("Fatura gravada com sucesso!", MsgBoxStyle.Information)
         Else
             MsgBox("Ocorreu um erro ao gravar a fatura!" & vbCrLf & vbCrLf & strMsgErro, MsgBoxStyle.Exclamation)
         End If
@@ -470,10 +486,13 @@ Public Class frmCadastroFaturasJuros
                         End If
 
                     Case "-1"   'Nenhum registro foi encontrado com os dados especificados ... **
+                        MsgBox("A parcela de referência desta fatura não foi encontrada!", MsgBoxStyle.Exclamation)
 
                     Case Else   'Erro na execução da query ... **
+                        MsgBox("Ocorreu um erro ao consultar a parcela de referência!", MsgBoxStyle.Exclamation)
 
                 End Select
+                If (rParcelas.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rParcelas.Close()
 
                 'Verificando o bloqueio da fatura ... *
                 strMsgErro = IsFaturaBloqueada(pIdFatura)
@@ -495,6 +514,7 @@ Public Class frmCadastroFaturasJuros
                 MsgBox("Ocorreu um erro ao consultar a fatura especificada!", MsgBoxStyle.Exclamation)
 
         End Select
+        If (rYellow.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rYellow.Close()
         txtCodigo.Select()
         txtCodigo.SelectAll()
 
