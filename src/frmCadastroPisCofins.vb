@@ -15,9 +15,9 @@ Public Class frmCadastroPisCofins
         ' month but keeps the year. This step moves the year too: 12/2023 spun up becomes 01/2023
         ' and is set to 01/2024. Setting Value here raises this event again, but by then
         ' mesAnterior already equals the new month, so neither branch runs a second time.
-        If dtpCompetencia.Value.Month = 1 And mesAnterior = 12 Then
+        If dtpCompetencia.Value.Month = 1 And mesAnterior = 12 And anoAtual = anoAnterior Then
             dtpCompetencia.Value = DateSerial(anoAnterior + 1, 1, 1)
-        ElseIf dtpCompetencia.Value.Month = 12 And mesAnterior = 1 Then
+        ElseIf dtpCompetencia.Value.Month = 12 And mesAnterior = 1 And anoAtual = anoAnterior Then
             dtpCompetencia.Value = DateSerial(anoAnterior - 1, 12, 1)
         End If
     End Sub
@@ -33,6 +33,11 @@ Public Class frmCadastroPisCofins
     Private Sub btExcluir_Click(sender As Object, e As EventArgs) Handles btExcluir.Click
         Dim SQL As String = ""
         Dim Retorno As String
+
+        If txtCodigoControle.Text = "" Then
+            MsgBox("Por favor, localize a alíquota que deseja excluir!", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
 
         If MsgBox("Tem certeza de que deseja excluir a alíquota de " & cbTipo.SelectedItem & " do mês " & dtpCompetencia.Text & "?" & vbNewLine & vbNewLine & _
                     "Esta operação não possui retorno.", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
@@ -126,6 +131,8 @@ Public Class frmCadastroPisCofins
             LimparCampos()
         End If
 
+        If rst.State = ADODB.ObjectStateEnum.adStateOpen Then rst.Close()
+
         txtCodigo.Select()
         txtCodigo.SelectAll()
     End Sub
@@ -149,9 +156,10 @@ Public Class frmCadastroPisCofins
             Exit Sub
         End If
 
-        ' Dots are removed as thousand separators and the comma becomes the decimal point before
-        ' an invariant parse. For example, "1.234,5" becomes "1234.5".
-        If Not Double.TryParse(Replace(Replace(txtAliquota.Text, ".", ""), ",", "."), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, valorAliquota) Then
+        ' When a comma is present, dots are removed as thousand separators and the comma becomes
+        ' the decimal point before an invariant parse. For example, "1.234,5" becomes "1234.5".
+        ' Without a comma, a dot is read as the decimal point.
+        If Not Double.TryParse(If(txtAliquota.Text.Contains(","), Replace(Replace(txtAliquota.Text, ".", ""), ",", "."), txtAliquota.Text), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, valorAliquota) Then
             MsgBox("Por favor, digite uma alíquota válida!", MsgBoxStyle.Exclamation)
             txtAliquota.Select()
             Exit Sub
@@ -176,6 +184,7 @@ Public Class frmCadastroPisCofins
             ElseIf Retorno = "-1" Then
             Else
                 MsgBox("Ocorreu um erro ao verificar se a alíquota informada já está cadastrada no banco de dados!", MsgBoxStyle.Exclamation)
+                Exit Sub
             End If
         End If
 

@@ -25,6 +25,11 @@ Public Class CadastroPisCofinsTests
         msgs = ResponderMensagens(Sub() frm.btExcluir.PerformClick(), DialogResult.Yes)
         Assert.Equal("Alíquota excluída com sucesso!", msgs.Last)
         Assert.Equal(0L, ConsultarValor("SELECT COUNT(*) FROM aliquotas_pis_cofins"))
+        ' Sem vírgula, o ponto é a vírgula decimal.
+        frm.btNova.PerformClick() : frm.dtpCompetencia.Value = #3/1/2024#
+        frm.cbTipo.SelectedItem = "PIS" : frm.txtAliquota.Text = "0.65"
+        ResponderMensagens(Sub() frm.btSalvar.PerformClick())
+        Assert.Equal("0.6500", ConsultarValor("SELECT CONCAT(aliquota) FROM aliquotas_pis_cofins"))
         FecharJanelas()
     End Sub
 
