@@ -3,6 +3,8 @@ Imports System.Drawing
 
 Public Class frmCancelamentoFatura
 
+    Private mIdFaturaCarregada As Integer = 0
+
 #Region "Métodos/Funções Privadas"
 
     ''' <summary>
@@ -26,6 +28,7 @@ Public Class frmCancelamentoFatura
             Case ""
                 'OK
                 txtIdFatura.Text = Format(pIdFatura, "000000")
+                mIdFaturaCarregada = pIdFatura
                 ' The three flags come from separate lookups, not from fields of this recordset.
                 chkCancelada.Checked = IsFaturaCancelada(pIdFatura)
                 chkContabilizada.Checked = IsFaturaContabilizada(pIdFatura)
@@ -158,6 +161,9 @@ Public Class frmCancelamentoFatura
         strSQL += "`flag_tipo` = 'F', "
         strSQL += "`id_usuario` = " & usuario.id & ", "
         strSQL += "`data_hora_usuario` = '" & Format(Now(), "yyyy-MM-dd HH:mm:ss") + "' "
+        ' The cancellation row and the invoice's flag are written in one transaction, so neither
+        ' stays without the other.
+        Executar("START TRANSACTION", 0)
         strErro = Executar(strSQL, 0)
 
         Select Case strErro
@@ -167,7 +173,12 @@ Public Class frmCancelamentoFatura
                 strSQL += "`flag_cancelada` = 'S' "
                 strSQL += "WHERE `id_fatura` = " & pIdFatura & " "
 
-                Call Executar(strSQL, 0)
+                strErro = Executar(strSQL, 0)
+                Executar(IIf(strErro = "", "COMMIT", "ROLLBACK"), 0)
+                If strErro <> "" Then
+                    MsgBox("Ocorreu um erro ao cancelar a fatura!" + vbCrLf + vbCrLf + strErro, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+                    Exit Select
+                End If
                 ' The invoice is reloaded without the block warning, because it is now cancelled
                 ' and would otherwise trigger the warning.
                 LocalizarFatura(pIdFatura, False)
@@ -176,6 +187,7 @@ Public Class frmCancelamentoFatura
 
             Case Else
                 'Exception
+                Executar("ROLLBACK", 0)
                 MsgBox("Ocorreu um erro ao cancelar a fatura!" + vbCrLf + vbCrLf + strErro, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
                 Exit Select
         End Select
@@ -203,6 +215,7 @@ Public Class frmCancelamentoFatura
         txtValorTotal.Clear()
         txtMotivo.Clear()
 
+        mIdFaturaCarregada = 0
         btCancelar.Enabled = False
         txtIdFatura.Select()
 
@@ -254,8 +267,8 @@ Public Class frmCancelamentoFatura
     End Sub
 
     ''' <summary>
-    ''' Enter on an empty box does nothing. Otherwise the text is converted to Integer implicitly,
-    ''' and suppressing the key stops the Enter from reaching the text box.
+    ''' Enter on an empty box does nothing. Otherwise the text is parsed as an Integer, and
+    ''' suppressing the key stops the Enter from reaching the text box.
     ''' </summary>
     Private Sub txtCodigoFatura_KeyDown(ByVal sender As System.Object, _
                                         ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtIdFatura.KeyDown
@@ -265,7 +278,12 @@ Public Class frmCancelamentoFatura
                     Exit Select
                 End If
                 e.SuppressKeyPress = True
-                LocalizarFatura(txtIdFatura.Text)
+                Dim intIdFatura As Integer
+                If Not Integer.TryParse(txtIdFatura.Text, intIdFatura) Then
+                    MsgBox("A fatura informada não existe!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly)
+                    Exit Select
+                End If
+                LocalizarFatura(intIdFatura)
 
             Case Else
                 'Não faz nada.
@@ -316,12 +334,12 @@ Public Class frmCancelamentoFatura
     End Sub
 
     Private Sub btCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btCancelar.Click
-        If txtIdFatura.Text = "" Then
+        If mIdFaturaCarregada = 0 Then
             'Não faz nada.
         Else
-            ' The id shown has leading zeros from the "000000" format, and these are dropped by
-            ' the implicit Integer conversion.
-            CancelarFatura(txtIdFatura.Text)
+            ' The id of the invoice last loaded is used, so the data shown matches the invoice
+            ' that is cancelled.
+            CancelarFatura(mIdFaturaCarregada)
         End If
 
     End Sub
