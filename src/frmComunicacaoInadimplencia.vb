@@ -12,6 +12,7 @@ Public Class frmComunicacaoInadimplencia
     Private ctrlCancelar As Boolean = False
 
     Private mailSmtpServer As SmtpServer
+    Private dadosContaCarregados As Boolean = False
     Private mailAddressTo As New List(Of Destinatario)
     Private mailAddressCc As New List(Of Destinatario)
     Private mailBodyModelo As String
@@ -177,6 +178,10 @@ Public Class frmComunicacaoInadimplencia
         Dim mailDelay As Integer = 2000
 
         GetDadosConta()
+        If Not dadosContaCarregados Then
+            f.AddLog("Envio cancelado!", True, False)
+            Return "Envio cancelado!"
+        End If
         Application.DoEvents()
 
         ' Sending runs on the UI thread. The DoEvents calls let the Cancel click run, and the flag
@@ -223,11 +228,15 @@ Public Class frmComunicacaoInadimplencia
                     Select Case rst("tipo").Value.ToString()
                         Case "DOC"
                             For Each addr As String In Split(rst("email").Value.ToString(), ";")
-                                Me.mailAddressTo.Add(New Destinatario With {.id = rst("id").Value, .mailAddress = New MailAddress(Trim(addr), rst("nome").Value.ToString())})
+                                If Trim(addr) <> "" Then
+                                    Me.mailAddressTo.Add(New Destinatario With {.id = rst("id").Value, .mailAddress = New MailAddress(Trim(addr), rst("nome").Value.ToString())})
+                                End If
                             Next
                         Case Else
                             For Each addr As String In Split(rst("email").Value.ToString(), ";")
-                                Me.mailAddressCc.Add(New Destinatario With {.id = rst("id").Value, .mailAddress = New MailAddress(Trim(addr), rst("nome").Value.ToString())})
+                                If Trim(addr) <> "" Then
+                                    Me.mailAddressCc.Add(New Destinatario With {.id = rst("id").Value, .mailAddress = New MailAddress(Trim(addr), rst("nome").Value.ToString())})
+                                End If
                             Next
                     End Select
 
@@ -265,7 +274,7 @@ Public Class frmComunicacaoInadimplencia
 
                     Application.DoEvents()
 
-                    If ListView1.CheckedItems.IndexOf(it) < ListView1.CheckedItems.Count Then
+                    If ListView1.CheckedItems.IndexOf(it) < ListView1.CheckedItems.Count - 1 OrElse rst.AbsolutePosition < rst.RecordCount Then
                         f.AddLog("Aguardando " & mailDelay / 1000 & " segundos para enviar a próxima mensagem...", True, False)
                     Else
                         f.AddLog("Envio concluído!", True, False)
@@ -277,6 +286,7 @@ Public Class frmComunicacaoInadimplencia
                         Sleep(mailDelay)
                     Else
                         f.AddLog("Envio cancelado!", True, False)
+                        Return "Envio cancelado!"
                     End If
 
                     rst.MoveNext()
@@ -313,7 +323,7 @@ Public Class frmComunicacaoInadimplencia
 
         For Each cc As Destinatario In pDestinatariosCc
             If cc.id > 0 Then
-                msg.To.Add(New MailAddress(cc.mailAddress.Address, cc.mailAddress.DisplayName))
+                msg.CC.Add(New MailAddress(cc.mailAddress.Address, cc.mailAddress.DisplayName))
             End If
         Next
 
@@ -345,6 +355,9 @@ Public Class frmComunicacaoInadimplencia
             ElseIf ex IsNot Nothing Then
                 Return "Detalhes do erro:" & vbNewLine & " - " & ex.Message
             End If
+        Finally
+            msg.Dispose()
+            smtp.Dispose()
         End Try
 
         ' Counts only successful sends. btProcessar_Click relists only when this is above zero.
@@ -387,6 +400,7 @@ Public Class frmComunicacaoInadimplencia
     End Sub
 
     Private Sub GetDadosConta()
+        dadosContaCarregados = False
         If cbContasEmail.Items.Count > 0 Then
             Dim strSql As String = ""
             Dim strErro As String = ""
@@ -410,6 +424,7 @@ Public Class frmComunicacaoInadimplencia
                     .address = rst("email_remetente").Value.ToString()
                     .displayName = rst("nome_remetente").Value.ToString()
                 End With
+                dadosContaCarregados = True
             ElseIf strErro = "-1" Then
                 ShowCenteredMessageBox.ShowMsgBox(Me, "Não foi possível recuperar os dados da conta de e-mail selecionada!" & vbNewLine & vbNewLine & "Verifique o cadastro de contas de e-mail e tente novamente.", nomeSistema, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Else

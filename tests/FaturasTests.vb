@@ -207,7 +207,11 @@ Public Class FaturasTests
         frm.CheckedListBox1.SetItemChecked(frm.CheckedListBox1.Items.IndexOf(outra), True)
         frm.btAnalisar.PerformClick()
         Assert.Equal({"000001-01-1", "000007-01-1"}, frm.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        ' Um ";" no fim do e-mail não é endereço; o contato de cópia vai em Cc.
+        ExecutarSql("UPDATE contatos SET email = 'ana@cliente.example;' WHERE id = 1")
+        Dim antes As String() = Directory.GetFiles(CaixaCorreio)
         Assert.Equal({"Envio concluído!", "Nenhum parcela encontrada!"}, ResponderMensagens(Sub() frm.btEnviar.PerformClick()))
+        Assert.Contains(Directory.GetFiles(CaixaCorreio).Except(antes).Select(Function(a) File.ReadAllText(a)), Function(t) t.Contains("Cc: ""Bruno"" <bruno@cliente.example>"))
         Assert.True(CBool(ConsultarValor("SELECT notificacao_inadimplencia FROM faturas_det WHERE id_fatura = 1")))
         Assert.True(CBool(ConsultarValor("SELECT notificacao_inadimplencia FROM `" & outra & "`.faturas_det WHERE id_fatura = 7")))
         FecharJanelas()
