@@ -130,6 +130,7 @@ Public Class frmIntegracaoFinanceiroRmEstorno
         Dim strSQL As String = ""
         Dim rst As New ADODB.Recordset
         Dim vFrmAguarde As frmAguarde
+        Dim vConsulta As String
 
         Me.listLanctos.Items.Clear()
         Me.txtValorTotal.Text = "0,00"
@@ -177,7 +178,9 @@ Public Class frmIntegracaoFinanceiroRmEstorno
             strSQL &= "ORDER BY `id_fatura`, `id_parcela`, `id_sub_parcela` "
         End If
 
-        If (modDatabase.Consultar(strSQL, rst) = "") Then
+        vConsulta = modDatabase.Consultar(strSQL, rst)
+
+        If (vConsulta = "") Then
             ' Valores mínimo e máximo do ProgressBar
             pBar.Minimum = 0
             pBar.Maximum = rst.RecordCount - 1
@@ -224,6 +227,8 @@ Public Class frmIntegracaoFinanceiroRmEstorno
             pBar.Visible = False
         End If
 
+        If (rst.State <> ADODB.ObjectStateEnum.adStateClosed) Then rst.Close()
+
         ' Every row is ticked at this point, so the sum of all rows equals the sum of the ticked
         ' ones.
         Me.txtValorTotal.Text = Format(SomaTotal(), "Standard")
@@ -234,6 +239,9 @@ Public Class frmIntegracaoFinanceiroRmEstorno
         ' Reversal stays disabled when nothing was found, so Estornar never runs on an empty list.
         If (Me.listLanctos.Items.Count > 0) Then
             Me.btEstornar.Enabled = True
+        ElseIf (vConsulta <> "" And vConsulta <> "-1") Then
+            MsgBox("Ocorreu um erro ao pesquisar os lançamentos!" & vbNewLine & vbNewLine & vConsulta, MsgBoxStyle.Exclamation)
+            Me.btEstornar.Enabled = False
         Else
             MsgBox("Não existem lançamentos no período informado!", MsgBoxStyle.Information)
             Me.btEstornar.Enabled = False
@@ -455,6 +463,8 @@ Public Class frmIntegracaoFinanceiroRmEstorno
                 MsgBox("Ocorre um erro ao pesquisar as informações da concessão!" & vbNewLine & vbNewLine & vConsulta, MsgBoxStyle.Exclamation)
             End If
         End If
+
+        If (rst.State <> ADODB.ObjectStateEnum.adStateClosed) Then rst.Close()
     End Sub
 
     ' ------------------------------------------------------------------------------------------------------
