@@ -1,7 +1,7 @@
 Public Class frmManutencaoLimparTabelas
 
     Private Sub btExecutar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btExecutar.Click
-        If chkExcluir.Checked = False And chkOtimizar.Checked = False Then
+        If chkExcluir.Checked = False And chkOtimizar.Checked = False And chkResetAutoIncrement.Checked = False Then
             MsgBox("Nada a fazer!", MsgBoxStyle.Information)
             Exit Sub
         End If
