@@ -63,12 +63,14 @@ Public Class frmMySqlConfig
                 ' throws if its value is missing.
                 key = My.Computer.Registry.CurrentUser.OpenSubKey(keyValueV2 + "conexoes", True)
                 key.DeleteValue(CStr(cmbConexoes.SelectedItem))
+                key.Close()
                 key = My.Computer.Registry.CurrentUser.OpenSubKey(keyValueV2 + "conexoes\detalhes", True)
                 key.DeleteValue(CStr(cmbConexoes.SelectedItem) & ";Host")
                 key.DeleteValue(CStr(cmbConexoes.SelectedItem) & ";User")
                 key.DeleteValue(CStr(cmbConexoes.SelectedItem) & ";Pass")
                 key.DeleteValue(CStr(cmbConexoes.SelectedItem) & ";Port")
                 key.DeleteValue(CStr(cmbConexoes.SelectedItem) & ";Pref")
+                key.Close()
                 CarregaConexoes()
                 txtHost.Clear()
                 txtUser.Clear()
@@ -125,6 +127,7 @@ Public Class frmMySqlConfig
             For Each itemNome In key.GetValueNames()
                 Me.cmbConexoes.Items.Add(itemNome) ' Adiciona a conecção.
             Next
+            key.Close()
         End If
     End Sub
     Private Sub frmMySqlConfig_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -201,12 +204,14 @@ Public Class frmMySqlConfig
         ' values must exist under the old name.
         key = My.Computer.Registry.CurrentUser.OpenSubKey(keyValueV2 + "conexoes", True)
         key.DeleteValue(pNomeAnterior)
+        key.Close()
         key = My.Computer.Registry.CurrentUser.OpenSubKey(keyValueV2 + "conexoes\detalhes", True)
         key.DeleteValue(pNomeAnterior & ";Host")
         key.DeleteValue(pNomeAnterior & ";User")
         key.DeleteValue(pNomeAnterior & ";Pass")
         key.DeleteValue(pNomeAnterior & ";Port")
         key.DeleteValue(pNomeAnterior & ";Pref")
+        key.Close()
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\" + keyValueV2 + "conexoes", pNomeNovo, "", RegistryValueKind.String)
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\" + keyValueV2 + "conexoes\detalhes", pNomeNovo & ";Host", txtHost.Text, RegistryValueKind.String)
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\" + keyValueV2 + "conexoes\detalhes", pNomeNovo & ";User", txtUser.Text, RegistryValueKind.String)
