@@ -947,6 +947,7 @@ Public Class frmNFeExportarArquivoTexto
             Windows.Forms.Application.DoEvents()
 		Next
 
+		If rs01.State = ObjectStateEnum.adStateOpen Then rs01.Close()
 
 		frmA.Close()
 
@@ -1099,6 +1100,8 @@ Public Class frmNFeExportarArquivoTexto
             Else
                 ShowCenteredMessageBox.ShowMsgBox(Me, "Ocorreu um erro ao inicializar a rotina de numeração automática das Notas Fiscais Eletrônicas. O processo de importação das faturas será cancelado." & vbNewLine & vbNewLine & _
                 "Por favor, entre em contato com o Helpdesk através do e-mail helpdesk@suporte.example.", nomeSistema, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                IsAnalisando = False
+                frmA.Close()
                 Exit Sub
             End If
         End If
@@ -1201,6 +1204,7 @@ Public Class frmNFeExportarArquivoTexto
                 ShowCenteredMessageBox.ShowMsgBox(Me, "Ocorreu um erro ao analisar as faturas!", nomeSistema, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 btExportar.Enabled = False
         End Select
+        If rs01.State = ObjectStateEnum.adStateOpen Then rs01.Close()
         IsAnalisando = False    'libera o recálculo do valor total.
         frmA.Close()
     End Sub
