@@ -8,11 +8,24 @@ Imports System.IO.File
 
 Public Class frmNFeImportarChavesAcesso
     Private Sub btImportar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btImportar.Click
-        Me.Importar()
+        Try
+            Me.Importar()
+        Finally
+            'Habilita os botões também após um erro, para que a janela possa ser fechada
+            Me.btImportar.Enabled = True
+            Me.btFechar.Enabled = True
+        End Try
     End Sub
 
     Private Sub btFechar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btFechar.Click
         Me.Close()
+    End Sub
+
+    Private Sub frmNFeImportarChavesAcesso_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        'Não permite fechar enquanto a importação está em andamento
+        If Me.btFechar.Enabled = False And e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+        End If
     End Sub
 
     Private Sub frmNFeImportarChavesAcesso_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -156,5 +169,9 @@ Public Class frmNFeImportarChavesAcesso
         Me.btImportar.Enabled = True
         ' Reached after every query outcome and after the missing-folder warning.
         Me.btFechar.Enabled = True
+
+        If mrstGeral.State <> ObjectStateEnum.adStateClosed Then
+            mrstGeral.Close()
+        End If
     End Sub
 End Class
