@@ -2,6 +2,8 @@ Imports System.IO
 
 Public Class frmNFeImportarChavesAcessoSigetPlus
 
+    Private importando As Boolean = False
+
 
     Private Sub frmNFeImportarChavesAcessoSigetPlus_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.ShowInTaskbar = GetConfig("sistema.forms.showInTaskbar", True, False, 0)
@@ -27,6 +29,8 @@ Public Class frmNFeImportarChavesAcessoSigetPlus
 
         Dim frmWait As New frmAguarde
         frmWait.Show(Me)
+        importando = True
+        Try
 
         Dim strPlanilha As String = txtCaminhoPlanilha.Text
         Dim vLinhas() As String = IO.File.ReadAllLines(strPlanilha)
@@ -48,15 +52,21 @@ Public Class frmNFeImportarChavesAcessoSigetPlus
             ' Only rows with exactly 59 fields are written, because fields 52, 54, 55 and 58 are
             ' read by position. Other rows are reported and skipped, and the loop goes on.
             If line.Length = 59 Then
-                ' Implicit conversion to Integer, so a non-numeric value here raises an error and
-                ' ends the import.
-                avc = line(58)
-                codigoOns = GetNumericFromString(line(52))
-                idNfe = line(54)
-                chaveNfe = GetNumericFromString(line(55))
-                ' Takes characters 23 to 25 of the key as the series, so a key with "001" in those
-                ' positions stores series 1.
-                serieNfe = Mid(chaveNfe, 23, 3)
+                ' Implicit conversion to Integer, so a row with a non-numeric value here is reported
+                ' and skipped, and the loop goes on.
+                Try
+                    avc = line(58)
+                    codigoOns = GetNumericFromString(line(52))
+                    idNfe = line(54)
+                    chaveNfe = GetNumericFromString(line(55))
+                    ' Takes characters 23 to 25 of the key as the series, so a key with "001" in those
+                    ' positions stores series 1.
+                    serieNfe = Mid(chaveNfe, 23, 3)
+                Catch ex As Exception
+                    ShowCenteredMessageBox.ShowMsgBox(Me, "Há um problema com os dados da linha " & i & "!" & vbNewLine & vbNewLine & ex.Message, nomeSistema, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    ProgressBarEx1.PerformStep()
+                    Continue For
+                End Try
 
                 queryUpdate = "UPDATE `faturas` SET "
                 queryUpdate &= "`id_nfe` = " & idNfe & ", "
@@ -86,7 +96,10 @@ Public Class frmNFeImportarChavesAcessoSigetPlus
             Me.Refresh()
         Next
 
-        frmWait.Close()
+        Finally
+            frmWait.Close()
+            importando = False
+        End Try
 
         ShowCenteredMessageBox.ShowMsgBox(Me, "Importação concluída!", nomeSistema, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
@@ -103,11 +116,16 @@ Public Class frmNFeImportarChavesAcessoSigetPlus
     End Sub
 
     Private Sub btImportar_Click(sender As Object, e As EventArgs) Handles btImportar.Click
+        If importando Then Return
         Importar()
     End Sub
 
     Private Sub btFechar_Click_1(sender As Object, e As EventArgs) Handles btFechar.Click
         Me.Close()
+    End Sub
+
+    Private Sub frmNFeImportarChavesAcessoSigetPlus_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        If importando Then e.Cancel = True
     End Sub
 
     Private Sub frmNFeImportarChavesAcessoSigetPlus_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
