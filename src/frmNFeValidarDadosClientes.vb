@@ -122,6 +122,8 @@ Public Class frmNFeValidarDadosClientes
             Case Else
         End Select
 
+        If rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
+
         SetListViewColumnWidth(ListView1)
 
         GroupBox1.Text = "Clientes Encontrados (" & ListView1.Items.Count & ")"
