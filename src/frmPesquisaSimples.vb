@@ -159,7 +159,7 @@ Public Class frmPesquisaSimples
         vTempoFinal = Now
 
         ' Exibe o tempo investido na busca
-        labelTempoPesquisa.Text = "Tempo: " & Format((vTempoFinal.Ticks - vTempoInicial.Ticks) / 10000, "00:00:00:000")
+        labelTempoPesquisa.Text = "Tempo: " & Format(New Date(vTempoFinal.Ticks - vTempoInicial.Ticks), "HH:mm:ss:fff")
 
         ' Fecha o Form de espera
         vFormAguarde.Close()
