@@ -314,6 +314,10 @@ Partial Public Class frmPrincipal
             End If
         End If
 
+        If rsCC.State = 1 Then
+            rsCC.Close()
+        End If
+
         'OK todos carregados
         Call GravaRastreamento("Entrou no sistema.")
 
@@ -385,6 +389,7 @@ Partial Public Class frmPrincipal
                 setMenuEnabled(MenuPrincipal, rs.Fields("name").Value, rs.Fields("habilitado").Value)
                 rs.MoveNext()
             Loop
+            rs.Close()
         End If
     End Sub
 
