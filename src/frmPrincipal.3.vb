@@ -457,7 +457,9 @@ Partial Public Class frmPrincipal
         End If
 
         path += "\FatT\"
+        Dim bolCaminhoRede As Boolean = path.StartsWith("\\")
         path = Replace(path, "\\", "\")
+        If bolCaminhoRede Then path = "\" & path
         path = Replace(path, "//", "/")
 
         If IO.Directory.Exists(path) Then
