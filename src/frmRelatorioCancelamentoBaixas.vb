@@ -4,9 +4,11 @@ Public Class frmRelatorioCancelamentoBaixas
         Dim frmX As New frmAguarde()
         frmX.Show(Me)
 
-        VisualizarImpressao()
-
-        frmX.Close()
+        Try
+            VisualizarImpressao()
+        Finally
+            frmX.Close()
+        End Try
     End Sub
 
     Private Sub btFechar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btFechar.Click
@@ -219,7 +221,13 @@ Public Class frmRelatorioCancelamentoBaixas
 
     Private Sub dtpDataFim_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpDataFim.Validated
         ' Resets the end checkbox to the start checkbox, so the end date cannot be turned on or
-        ' off by itself.
+        ' off by itself. An end date before the start date is moved up to match.
         dtpDataFim.Checked = dtpDataIni.Checked
+
+        If dtpDataIni.Checked = True Then
+            If dtpDataFim.Value < dtpDataIni.Value Then
+                dtpDataFim.Value = dtpDataIni.Value
+            End If
+        End If
     End Sub
 End Class
