@@ -141,6 +141,10 @@ Public Class frmRelatorioCancelamentoFaturas
         ' The end date follows the start date's checkbox, so it cannot be turned on or off by
         ' itself.
         dtpDataFim.Checked = dtpDataIni.Checked
+        If dtpDataIni.Checked Then
+            If dtpDataFim.Value < dtpDataIni.Value Then _
+                dtpDataFim.Value = dtpDataIni.Value
+        End If
     End Sub
 
     ''' <summary>Seleciona o código do cliente ao receber o foco.</summary>
