@@ -44,6 +44,8 @@ Public Class frmRelatorioContatos
                 report.Load(My.Application.Info.DirectoryPath & "\Report\relatorioListagemContato.rpt")
             Catch ex As Exception
                 MsgBox("Não foi possível localizar o arquivo `relatorioListagemContato.rpt`!", MsgBoxStyle.Critical)
+                report.Dispose()
+                If rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
                 Exit Sub
             End Try
 
@@ -61,8 +63,12 @@ Public Class frmRelatorioContatos
 
         ElseIf (erro = "-1") Then
             MsgBox("Não existem contatos cadastrados!", MsgBoxStyle.Exclamation)
+            report.Dispose()
+            If rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
         Else
             MsgBox("Ocorreu um erro ao gerar o relatório!" & vbNewLine & vbNewLine & erro, MsgBoxStyle.Critical)
+            report.Dispose()
+            If rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
         End If
     End Sub
 

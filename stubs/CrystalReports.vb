@@ -70,6 +70,11 @@ Namespace CrystalDecisions.CrystalReports.Engine
             Return New MemoryStream(Encoding.UTF8.GetBytes(Texto()))
         End Function
 
+        ' Drops the rows read from the data source.
+        Public Sub Dispose()
+            lstLinhas.Clear()
+        End Sub
+
         Friend Function Texto() As String
             If strArquivo Is Nothing Then Throw New InvalidOperationException("Load report failed.")
             Dim lstTexto As New List(Of String) From {Path.GetFileName(strArquivo.Replace("\"c, "/"c))}
