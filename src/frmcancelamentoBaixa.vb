@@ -15,6 +15,9 @@ Imports GemBox.Spreadsheet
 ''' </summary>
 Public Class frmcancelamentoBaixa
 
+    ' Código do cliente cujas parcelas estão listadas
+    Private intCodigoClienteListado As Integer
+
 #Region " Botões do ToolStrip "
     ' Botão Novo
     Private Sub btNova_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btNova.Click
@@ -150,6 +153,7 @@ Public Class frmcancelamentoBaixa
         Select Case retorno
             Case ""
                 txtCodigoCliente.Text = pCodigo
+                intCodigoClienteListado = pCodigo
                 txtRazaoSocial.Text = rsCliente.Fields("razao_social").Value & ""
 
             Case "-1"
@@ -216,6 +220,8 @@ Public Class frmcancelamentoBaixa
 
         ' Mensagem
 Mensagem:
+        If rsCliente.State = ADODB.ObjectStateEnum.adStateOpen Then rsCliente.Close()
+        If rsIntervalos.State = ADODB.ObjectStateEnum.adStateOpen Then rsIntervalos.Close()
         txtCodigoCliente.SelectAll()
 
     End Sub
@@ -291,13 +297,13 @@ Mensagem:
                     strSQL = strSQL & "`id_fatura` = " & txtCodigoFatura.Text & ", "
                     strSQL = strSQL & "`id_parcela` = " & txtNrParcela.Text & ", "
                     strSQL = strSQL & "`id_sub_parcela` = " & txtSubParcela.Text & ", "
-                    strSQL = strSQL & "`codigo_ons` = " & txtCodigoCliente.Text & ", "
+                    strSQL = strSQL & "`codigo_ons` = " & intCodigoClienteListado & ", "
                     ' CDbl and then Replace give a dot decimal for SQL under comma-decimal
                     ' cultures. For example, "1.234,56" becomes 1234.56, then "1234,56", then
                     ' "1234.56".
                     strSQL = strSQL & "`valor_fatura` = " & Replace(CDbl(txtValorParcela.Text), ",", ".") & ", "
                     strSQL = strSQL & "`valor_pago` = " & Replace(CDbl(txtValorPago.Text), ",", ".") & ", "
-                    strSQL = strSQL & "`data_pagamento` = '" & Format(dtpDataBaixa.Value, "yyyy-MM-dd") & "', "
+                    strSQL = strSQL & "`data_pagamento` = '" & Format(Date.ParseExact(lvParcelas.SelectedItems(0).SubItems(5).Text, "dd/MM/yyyy", Globalization.CultureInfo.CurrentCulture), "yyyy-MM-dd") & "', "
                     strSQL = strSQL & "`data_cancelamento` = '" & Format(Now(), "yyyy-MM-dd") & "', "
                     ' Backslashes and single quotes are doubled for the string literal. For
                     ' example, it's\x becomes it''s\\x.
@@ -344,6 +350,7 @@ Mensagem:
         Dim rsBaixa As New ADODB.Recordset
         Dim sIdParcela As Integer
         Dim sIdSubParcela As Integer
+        Dim strRetorno As String = ""
 
         strSQL = "SELECT * "
         strSQL &= "FROM `faturas_det` "
@@ -388,8 +395,10 @@ Mensagem:
             strSQL &= "WHERE `id_fatura` = " & pIdFatura & " "
             strSQL &= "AND `id_parcela` = " & pIdParcela & "  "
             strSQL &= "AND `id_sub_parcela` > " & pIdSubParcela & " "
-            Executar(strSQL)
+            strRetorno = Executar(strSQL)
+            If strRetorno <> "" Then GoTo Falha
         End If
+        If rsBaixa.State = ADODB.ObjectStateEnum.adStateOpen Then rsBaixa.Close()
 
         ' Limpar os dados da parcela
         '===========================================================================================
@@ -402,7 +411,8 @@ Mensagem:
         strSQL &= "WHERE `id_fatura` = " & pIdFatura & " "
         strSQL &= "AND `id_parcela` = " & pIdParcela & " "
         strSQL &= "AND `id_sub_parcela` = " & pIdSubParcela & " "
-        Executar(strSQL)
+        strRetorno = Executar(strSQL)
+        If strRetorno <> "" Then GoTo Falha
 
         ' Apagar os Impostos
         '===========================================================================================
@@ -410,7 +420,8 @@ Mensagem:
         strSQL &= "FROM `faturas_impostos` "
         strSQL &= "WHERE `id_fatura` = " & pIdFatura & " "
         strSQL &= "AND `id_parcela` = " & pIdParcela & " "
-        Executar(strSQL)
+        strRetorno = Executar(strSQL)
+        If strRetorno <> "" Then GoTo Falha
 
         ' Volta o Boleto para Aprovado
         '===========================================================================================
@@ -419,9 +430,16 @@ Mensagem:
         strSQL &= "WHERE `id_fatura` = " & pIdFatura & " "
         strSQL &= "AND `id_parcela` = " & pIdParcela & " "
         strSQL &= "AND `id_sub_parcela` = " & pIdSubParcela & " "
-        Executar(strSQL)
+        strRetorno = Executar(strSQL)
+        If strRetorno <> "" Then GoTo Falha
 
         Return True
+
+Falha:
+        If rsBaixa.State = ADODB.ObjectStateEnum.adStateOpen Then rsBaixa.Close()
+        MsgBox("Ocorreu um erro ao cancelar a baixa da parcela selecionada!" _
+            & vbNewLine & vbNewLine & strRetorno, MsgBoxStyle.Exclamation)
+        Return False
 
     End Function
 

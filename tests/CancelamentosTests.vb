@@ -61,6 +61,8 @@ Public Class CancelamentosTests
         Assert.Equal("Baixa cancelada com sucesso!", Cancelar(1).Last)
         Assert.Equal("1 500.00 2024-03-15,2 0.00 -", ConsultarValor("SELECT GROUP_CONCAT(id_parcela, ' ', valor_pago, ' ', IFNULL(data_pagamento, '-') ORDER BY id_parcela) FROM faturas_det"))
         Assert.Equal("0 Aprovado P 2 Pagamento estornado", ConsultarValor("SELECT CONCAT((SELECT COUNT(*) FROM faturas_impostos), ' ', status, ' ', flag_tipo, ' ', c.id_parcela, ' ', motivo) FROM boletos, cancelamentos c"))
+        ' O registro guarda a data do pagamento da parcela, não a do filtro.
+        Assert.Equal("2024-03-15", ConsultarValor("SELECT CONCAT(data_pagamento) FROM cancelamentos"))
         FecharJanelas()
     End Sub
 
