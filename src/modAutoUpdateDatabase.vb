@@ -56,17 +56,17 @@ Module modAutoUpdateDatabase
                             If Trim(vSQL) <> "" Then
                                 'Executa o sql
                                 Try
-                                    ' Any error here is swallowed and the version below still
-                                    ' advances. This text runs without the [[...]] table
+                                    ' An error here stops the update, so the version below is not
+                                    ' advanced. This text gets the same [[...]] table
                                     ' placeholder replacement that "/"-terminated statements get.
-                                    Executar(vSQL)
+                                    If Executar(Replace(Replace(Replace(Replace(vSQL, "`[[clientes]]`", strTabelaClientes), "`[[contatos]]`", strTabelaContatos), "`[[grupo_empresarial]]`", strTabelaGrupoEmpresarial), "[[sys]]", strPrefixoTabelas)) <> "" Then Exit Do
                                 Catch ex As Exception
                                 End Try
+                            End If
                                 'Atualiza a versao
                                 strVersion = CStr(intVersion)
-                                ' This is only reached when text remains after the block's last
-                                ' "/". A block ending in "/" just before END leaves the stored
-                                ' version unchanged.
+                                ' This is reached whether or not text remains after the block's
+                                ' last "/".
                                 SetConfig("sistema.versaoBancoDados", "String", intVersion, "0", "Última atualização do banco de dados", 1)
 
                                 'Se for a versão 37
@@ -134,7 +134,6 @@ Module modAutoUpdateDatabase
                                     End Select
 
                                 End If
-                            End If
                             ' Reset so the next block starts with no leftover SQL.
                             vControle = False
                             vSQL = ""
@@ -143,7 +142,7 @@ Module modAutoUpdateDatabase
                             'Executa o sql
                             Try
                                 ' Solução provisória para substituição das tabelas no sql
-                                Executar(Replace(Replace(Replace(Replace(vSQL, "`[[clientes]]`", strTabelaClientes), "`[[contatos]]`", strTabelaContatos), "`[[grupo_empresarial]]`", strTabelaGrupoEmpresarial), "[[sys]]", strPrefixoTabelas))
+                                If Executar(Replace(Replace(Replace(Replace(vSQL, "`[[clientes]]`", strTabelaClientes), "`[[contatos]]`", strTabelaContatos), "`[[grupo_empresarial]]`", strTabelaGrupoEmpresarial), "[[sys]]", strPrefixoTabelas)) <> "" Then Exit Do
                             Catch ex As Exception
                             End Try
                             vSQL = ""
