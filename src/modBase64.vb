@@ -6,7 +6,7 @@ Module modBase64
     ''' </summary>
     Function EncodeFile(ByVal srcFile As String) As String
         Try
-            Dim infile As New IO.FileStream(srcFile, IO.FileMode.Open)
+            Dim infile As New IO.FileStream(srcFile, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
             Dim buff() As Byte
             ' An empty file gives an empty array and so an empty string.
             ReDim buff(CInt(infile.Length) - 1)
