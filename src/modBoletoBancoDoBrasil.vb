@@ -460,6 +460,8 @@ Module modBoletoBancoDoBrasil
         sArquivo &= "000000"
         sArquivo &= Space(205) & vbCrLf
 
+        rstEmpresa.Close()
+
         modPrincipal.SetConfig("boleto.sequencialRemessa", "Número Inteiro", intSequencial, "", "", 0)
         Return sArquivo
 
