@@ -58,6 +58,7 @@ Module modBoletoBancoDoNordeste
 
         '049-078-X(30)-NOME DA EMPRESA
         sBuffer &= RemoveSpecialChar(Left(rstEmpresa.Fields("razao_social").Value.PadRight(30, " "), 30))
+        rstEmpresa.Close()
 
         '079-081-9(3)-CÓDIGO DO BANCO
         sBuffer &= GetConfig("boleto.numeroBanco")
@@ -285,7 +286,7 @@ Module modBoletoBancoDoNordeste
         sCodigoBarras &= pFatorVencimento
 
         'Posição CB.10-19 Valor do título (10 posições)
-        sCodigoBarras &= CStr(pValorDocumento * 100).PadLeft(10, "0")
+        sCodigoBarras &= CStr(CLng(Math.Round(pValorDocumento * 100))).PadLeft(10, "0")
 
         'Posição CB.20-23 Agência (3 posições) 
         sCodigoBarras &= GetConfig("boleto.cedente.agencia")
@@ -522,7 +523,7 @@ Module modBoletoBancoDoNordeste
         sCampo5 &= pFatorVencimento
 
         '(VVVVVVVVVV) Valor nominal (10 posições) 
-        sCampo5 &= CStr(pValorDocumento * 100).PadLeft(10, "0")
+        sCampo5 &= CStr(CLng(Math.Round(pValorDocumento * 100))).PadLeft(10, "0")
 
         'Montagem da Linha Digitável 
         Return sCampo1 & " " & sCampo2 & " " & sCampo3 & " " & sCampo4 & " " & sCampo5
