@@ -77,7 +77,7 @@ Module modBoletoBradesco
       strRemessa &= Format(CInt(CStr(rst.Fields("id_fatura").Value) & CStr(rst.Fields("id_parcela").Value) & "1"), "0000000000")  'TAMANHO 10 pos 111 Nº Documento, nota fiscal / Duplicata (Alfanumérico)
       strRemessa &= Format(rst.Fields("data_vencimento").Value, "ddMMyy") 'TAMANHO 6 pos 121 Data de vencimento do título (DDMMAA) (Numérico)
       ' Value in cents, left-padded to 13. For example, 150.25 becomes 0000000015025.
-      strRemessa &= CStr(rst.Fields("valor_parcela").Value * 100).PadLeft(13, "0") 'TAMANHO 13 pos 127 Valor do título (Numérico)
+      strRemessa &= CStr(CLng(Math.Round(rst.Fields("valor_parcela").Value * 100))).PadLeft(13, "0") 'TAMANHO 13 pos 127 Valor do título (Numérico)
       strRemessa &= "".PadLeft(3, "0") 'TAMANHO 3 pos 140 Código do Banco (Numérico)
       strRemessa &= "".PadLeft(5, "0") 'TAMANHO 5 pos 143 Agência Cobradora (Alfanumérico)
       strRemessa &= "01" 'TAMANHO 2 pos 148 Espécie do Título NOTA PROMISSORIA 01 (Numérico)
@@ -92,7 +92,7 @@ Module modBoletoBradesco
       strRemessa &= "".PadLeft(13, "0")   'TAMANHO 13 pos 206 Valor do abatimento (Numérico)
       strRemessa &= "02"   'TAMANHO 2 pos 219 Código da inscrição do Pagador (Numérico)
       ' Dots, slash and hyphen are removed so only the digits fill the 14-character field.
-      strRemessa &= Replace(Replace(Replace(rst2.Fields("cnpj").Value, ".", ""), "/", ""), "-", "").Trim()   'TAMANHO 14 pos 221 Número da inscrição do Pagador (CPF / CNPJ) (Numérico)
+      strRemessa &= Replace(Replace(Replace(rst2.Fields("cnpj").Value, ".", ""), "/", ""), "-", "").Trim().PadLeft(14, "0")   'TAMANHO 14 pos 221 Número da inscrição do Pagador (CPF / CNPJ) (Numérico)
       strRemessa &= modPrincipal.RemoveSpecialChar(Microsoft.VisualBasic.Left(rst2.Fields("razao_social").Value.PadRight(40, " "), 40), False, False) 'TAMANHO 40 pos 235 Nome do Pagador (Alfanumérico)
       strRemessa &= modPrincipal.RemoveSpecialChar(Microsoft.VisualBasic.Left(String.Concat(rst2.Fields("endereco").Value, ", ", rst2.Fields("numero").Value, " - ", rst2.Fields("complemento").Value).PadRight(40, " "), 40), False, False) 'TAMANHO 40 pos 275 Endereço do Pagador (Alfanumérico)
       strRemessa &= "".PadRight(12, " ")  'TAMANHO 12 pos 315 FIXO - Branco (Alfanumérico)
@@ -118,6 +118,8 @@ Module modBoletoBradesco
     ' leaves the stored sequence unchanged.
     modPrincipal.SetConfig("boleto.sequencialRemessa", "Número Inteiro", pSeqRemessa, "", "", 0)
 
+    rstEmpresa.Close()
+
     Return strRemessa
 
   End Function
@@ -139,10 +141,10 @@ Module modBoletoBradesco
     strLivre &= CStr(pValorDocumento * 100).PadLeft(10, "0")
 
     'agência
-    strReferenciaBanco &= modPrincipal.GetConfig("boleto.cedente.agencia", Nothing, False, 0)
+    strReferenciaBanco &= CStr(modPrincipal.GetConfig("boleto.cedente.agencia", Nothing, False, 0)).PadLeft(4, "0")
 
     'carteira
-    strReferenciaBanco &= modPrincipal.GetConfig("boleto.carteira", Nothing, False, 0)
+    strReferenciaBanco &= CStr(modPrincipal.GetConfig("boleto.carteira", Nothing, False, 0)).PadLeft(2, "0")
 
     'nossoNumero (11) - sem dígito
     strReferenciaBanco &= Microsoft.VisualBasic.Left(pNossoNumero, 11)
@@ -461,6 +463,8 @@ Module modBoletoBradesco
 
     resultado = modDatabase.Consultar(strSQL, rst)
 
+    Try
+
     ' Only an empty result from Consultar reads the row. "-1" and any other result return an empty
     ' identification.
     If resultado = "" Then
@@ -479,6 +483,10 @@ Module modBoletoBradesco
       Return ""
 
     End If
+
+    Finally
+      If rst.State = ADODB.ObjectStateEnum.adStateOpen Then rst.Close()
+    End Try
 
   End Function
 
