@@ -48,6 +48,7 @@ Module modBoletoItau
         ' The name is cut to 30 before RemoveSpecialChar. The field stays 30 wide only if that
         ' call keeps the length, and the same holds for the payer fields below.
         remessa += RemoveSpecialChar(Left(rstCedente.Fields("razao_social").Value.PadRight(30, " "), 30), False, False) 'nome do cedente
+        rstCedente.Close()
         remessa += "341" 'id itaú
         remessa += "BANCO ITAU SA".PadRight(15, " ") 'nome do banco itaú
         remessa += Format(Now(), "ddMMyy") ' data de geração do arquivo ddMMyy
@@ -309,7 +310,7 @@ Module modBoletoItau
     ''' position 5) and GetCodigoBarras (digits only) both depend on this exact form.
     ''' </summary>
     Public Function GetNossoNumero(ByVal pAgencia As Integer, ByVal pContaCorrente As Integer, ByVal pCarteira As Integer, ByVal pNossoNumero As Long) As String
-        Dim CodNossoNumero As String = pAgencia & pContaCorrente & pCarteira & Format(pNossoNumero, "00000000") 'CodNossoNumero sendo montado para o calculo do módulo das 3 contas -- 4+5+3+8 = 20 posições
+        Dim CodNossoNumero As String = Format(pAgencia, "0000") & Format(pContaCorrente, "00000") & Format(pCarteira, "000") & Format(pNossoNumero, "00000000") 'CodNossoNumero sendo montado para o calculo do módulo das 3 contas -- 4+5+3+8 = 20 posições
         Dim intSomaProd As Integer = 0
         Dim Lmult As Integer = 2
         Dim DigitoVerificador As Integer = 0
@@ -846,7 +847,9 @@ Module modBoletoItau
             Case ""
                 ' Rebuilds the same identification as the seu número in the remittance detail,
                 ' without the padding to 25, so both layouts must change together.
-                Return (rst.Fields("codigo_ons").Value & Format(rst.Fields("id_fatura").Value, "000000") & Format(rst.Fields("id_parcela").Value, "00") & rst.Fields("id_sub_parcela").Value)
+                retorno = (rst.Fields("codigo_ons").Value & Format(rst.Fields("id_fatura").Value, "000000") & Format(rst.Fields("id_parcela").Value, "00") & rst.Fields("id_sub_parcela").Value)
+                rst.Close()
+                Return (retorno)
             Case "-1"
                 Return ("")
             Case Else
@@ -879,9 +882,12 @@ Module modBoletoItau
         Select Case retorno
             Case ""
                 If IsDBNull(rst.Fields("data_vencimento").Value) Then
+                    rst.Close()
                     Return (DateSerial(0, 0, 0))
                 Else
-                    Return (rst.Fields("data_vencimento").Value)
+                    Dim dataVencimento As Date = rst.Fields("data_vencimento").Value
+                    rst.Close()
+                    Return (dataVencimento)
                 End If
             Case Else
                 Return (DateSerial(0, 0, 0))

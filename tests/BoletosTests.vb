@@ -84,6 +84,12 @@ Public Class BoletosTests
     End Sub
 
     <Fact>
+    Public Sub NossoNumeroItauComContaIniciadaPorZero()
+        ' O zero à esquerda da conta 01234 conta no dígito do nosso número.
+        Assert.Equal("109/00042011-6", modBoletoItau.GetNossoNumero(1234, 1234, 109, 42011))
+    End Sub
+
+    <Fact>
     Public Sub PagamentoAMenorLancaSubParcelaEBaixaUmaVezSo()
         PrepararBoletos("237", "09", "0012345")
         ExecutarSql("UPDATE faturas_det SET nosso_numero = '000000420118' WHERE id_parcela = 1")
