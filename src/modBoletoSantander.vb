@@ -67,6 +67,7 @@ Module modBoletoSantander
         strLinha = strLinha & Format(lngSequencialRemessa, "00000000")
         strLinha = strLinha & Format(Now, "ddMMyyyy")
         strLinha = strLinha & Space(41) & vbNewLine
+        rstEmpresa.Close()
 
         'Montando o detalhe
         While Not rst.EOF
@@ -87,6 +88,7 @@ Module modBoletoSantander
             ' the first row returned supplies the address.
             Consultar(strSelect2, rstClientes)
 
+            If Not rstClientes.EOF Then
             'Segmento P'''''''''''''''''''''''
             strLinha = strLinha & GetConfig("boleto.numeroBanco", Nothing, False, 0)
             strLinha = strLinha & "0001"
@@ -119,7 +121,7 @@ Module modBoletoSantander
             Dim dblValorRetencaoTotal As Double = GetValorRetencaoTotal(rst.Fields("valor_parcela").Value, rstClientes.Fields("codigo_ons").Value)
             ' Amount is the installment minus GetValorRetencaoTotal's result, in cents,
             ' zero-padded to 15. For 1234.50 with no retention this gives 000000000123450.
-            strLinha = strLinha & CStr((rst.Fields("valor_parcela").Value - dblValorRetencaoTotal) * 100).PadLeft(15, "0")
+            strLinha = strLinha & CStr(CLng((rst.Fields("valor_parcela").Value - dblValorRetencaoTotal) * 100)).PadLeft(15, "0")
             strLinha = strLinha & "0000"
             strLinha = strLinha & "0"
             strLinha = strLinha & Space(1)
@@ -183,6 +185,8 @@ Module modBoletoSantander
             lngSequencialRegistro = lngSequencialRegistro + 1
             lngSequencialRegistroQ = lngSequencialRegistroQ + 1
 
+            End If
+
             'Próxima linha
             rst.MoveNext()
             ' Closed on each pass so the same recordset can be opened again by the next title's
@@ -236,7 +240,7 @@ Module modBoletoSantander
         resultado = resultado & pFatorVencimento
 
         'Posição 10 a 19 - Valor
-        resultado = resultado & CStr(pValorDocumento * 100).PadLeft(10, "0")
+        resultado = resultado & CStr(CLng(pValorDocumento * 100)).PadLeft(10, "0")
 
         'Posição 20 a 20 - Dígito verificador
         resultado = resultado & "9"
@@ -343,7 +347,7 @@ Module modBoletoSantander
         campo5 = campo5 & pFatorVencimento
         ' Value in cents padded to 10, the same form GetCodigoBarras uses. Both must change
         ' together or the line will not match the barcode.
-        campo5 = campo5 & CStr(pValorDocumento * 100).PadLeft(10, "0")
+        campo5 = campo5 & CStr(CLng(pValorDocumento * 100)).PadLeft(10, "0")
 
         'Resultado
         GetLinhaDigitavel = campo1 & " " & campo2 & " " & campo3 & " " & campo4 & " " & campo5
@@ -632,10 +636,12 @@ Module modBoletoSantander
         ' function return an empty string.
         If strResult = "" Then
 
-            Return rstVencimentos.Fields("codigo_ons").Value & _
+            Dim strIdentificacao As String = rstVencimentos.Fields("codigo_ons").Value & _
             Format(rstVencimentos.Fields("id_fatura").Value, "000000") & _
             Format(rstVencimentos.Fields("id_parcela").Value, "00") & _
             rstVencimentos.Fields("id_sub_parcela").Value
+            rstVencimentos.Close()
+            Return strIdentificacao
 
         End If
 
