@@ -195,7 +195,7 @@ Partial Module modPrincipal
                         strMsgFatura = Replace(strMsgFatura, "[SISTEMA.ALIQ_COF]", rsFatura.Fields("aliquota_cofins").Value)
                         strMsgFatura = Replace(strMsgFatura, "[CABECALHO.VLR_COFINS]", Format(rsFatura.Fields("valor_cofins").Value, "Standard"))
                     End If
-                    ' Only counts of 1 and 3 fill the instalment tags. For any other count no
+                    ' Only counts of 1 to 3 fill the instalment tags. For any other count no
                     ' instalment tag is touched and the total stays 0.
                     Select Case rsItensFatura.RecordCount
                         Case 0
@@ -343,7 +343,7 @@ Partial Module modPrincipal
                             Next
                         ' AbsolutePosition is 1-based, so rows 1, 2 and 3 fill template slots 1, 2
                         ' and 3 in id_parcela order.
-                        Case 3
+                        Case 2, 3
                             While Not rsItensFatura.EOF
                                 If bItemRetencao Then
                                     dblVlrRetCofins = GetValorRetencaoCofins(rsItensFatura.Fields("valor_parcela").Value)
@@ -460,6 +460,20 @@ Partial Module modPrincipal
                                 End If
                                 rsItensFatura.MoveNext()
                             End While
+
+                            Dim j As Integer
+
+                            ' Slots beyond the number of instalments are blanked so no raw tags remain.
+                            For j = rsItensFatura.RecordCount + 1 To 3
+                                strMsgFatura = Replace(strMsgFatura, "[ITENS.SEQ_FATURA" & j & "]", "")
+                                strMsgFatura = Replace(strMsgFatura, "[ITENS.DAT_VENCTO" & j & "]", "")
+                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_FATURA" & j & "]", "")
+                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_COFINS" & j & "]", "")
+                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_CSLL" & j & "]", "")
+                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_IRRF" & j & "]", "")
+                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_PIS" & j & "]", "")
+                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_LIQUIDO" & j & "]", "")
+                            Next
                     End Select
 
                     ' The total is the sum of net values when retention applies, otherwise the sum
@@ -492,11 +506,11 @@ Partial Module modPrincipal
 
                         msgHtmlLinkNfe &= "Download:"
 
-                        ' Each link depends only on its own flag.
-                        If criarLinkFaturaXml Then
+                        ' Each link depends on its own flag; each link also needs its file name.
+                        If criarLinkFaturaXml And nomeArquivoXmlNfe <> "" Then
                             msgHtmlLinkNfe &= " &nbsp &nbsp &nbsp &nbsp [&nbsp<b><a href=""" & nomeArquivoXmlNfe & """ target=""_blank"">XML</a></b>&nbsp]"
                         End If
-                        If criarLinkFaturaDanfe Then
+                        If criarLinkFaturaDanfe And nomeArquivoPdfDanfe <> "" Then
                             msgHtmlLinkNfe &= " &nbsp &nbsp &nbsp &nbsp [&nbsp<b><a href=""" & nomeArquivoPdfDanfe & """ target=""_blank"">DANFE</a></b>&nbsp]"
                         End If
                     End If
