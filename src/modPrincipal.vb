@@ -133,6 +133,7 @@ Partial Module modPrincipal
         strErrorDesc = Executar(strSQL, 0)
         If strErrorDesc <> "" Then
             MsgBox("Ocorreu um erro ao realizar a baixa da parcela selecionada!" & vbNewLine & vbNewLine & strErrorDesc, vbExclamation)
+            Exit Sub
         End If
 
         'Exclui possíveis impostos atribuídos a esta parcela
@@ -145,6 +146,7 @@ Partial Module modPrincipal
             strErrorDesc = Executar(strSQL, 0)
             If strErrorDesc <> "" Then
                 MsgBox("Ocorreu um erro ao excluir possíveis impostos atribuídos a esta parcela!" & vbNewLine & vbNewLine & strErrorDesc, vbExclamation)
+                Exit Sub
             End If
         End If
 
@@ -169,6 +171,7 @@ Partial Module modPrincipal
                     rs.Close()
                 Else
                     MsgBox("Ocorreu um erro ao consultar as contas contábeis dos impostos retidos!" & vbNewLine & vbNewLine & strErrorDesc, vbExclamation)
+                    Exit Sub
                 End If
             Else
                 strContaConcCofins = rs.Fields("conta_arrec_deb_cofins").Value & ""
@@ -196,6 +199,7 @@ Partial Module modPrincipal
                     rs.Close()
                 Else
                     MsgBox("Ocorreu um erro ao consultar a alíquota de retenção praticada pelo cliente!" & vbNewLine & vbNewLine & strErrorDesc, vbExclamation)
+                    Exit Sub
                 End If
             Else
                 dblAliquotaCliente = rs.Fields("aliquota_retencao").Value
@@ -382,7 +386,7 @@ Partial Module modPrincipal
             Exit Function
         End If
 
-        If paramValue IsNot Nothing Then paramValue = rs.Fields("valor").Value
+        paramValue = rs.Fields("valor").Value
 
         ConfigExists = True
 
@@ -454,6 +458,8 @@ Partial Module modPrincipal
                                  Optional ByVal pProxyUser As String = "", _
                                  Optional ByVal pProxyPass As String = "") As Stream
 
+        Dim wresp As System.Net.HttpWebResponse = Nothing
+
         Try
 
             ' Force the use of Tls because (some) old ciphers have been
@@ -469,12 +475,12 @@ Partial Module modPrincipal
                 wreq.Proxy = proxy
             End If
 
-            Dim wresp As System.Net.HttpWebResponse = CType(wreq.GetResponse(), System.Net.HttpWebResponse)
+            wresp = CType(wreq.GetResponse(), System.Net.HttpWebResponse)
 
             Dim file As System.IO.Stream = wresp.GetResponseStream()
             file.ReadTimeout = 10000
             Dim total As Integer = CInt(wresp.ContentLength)
-            Dim reading = New Byte((total)) {}
+            Dim reading = New Byte(Math.Max(total, 0) - 1) {}
             Dim totalBytesRead As Integer = reading.Length
             Dim startPos As Integer = 0
             While totalBytesRead > 0
@@ -486,12 +492,21 @@ Partial Module modPrincipal
                 totalBytesRead -= bytesRead
                 Application.DoEvents()
             End While
+            If total < 0 Then
+                Dim conteudo As New MemoryStream()
+                file.CopyTo(conteudo)
+                reading = conteudo.ToArray()
+            End If
 
             DownloadFile = New MemoryStream(reading)
 
         Catch ex As Exception
 
             DownloadFile = Nothing
+
+        Finally
+
+            If wresp IsNot Nothing Then wresp.Close()
 
         End Try
 
@@ -524,6 +539,10 @@ Partial Module modPrincipal
                                  Optional ByVal pProxyUser As String = "", _
                                  Optional ByVal pProxyPass As String = "") As String
 
+        Dim wresp As System.Net.HttpWebResponse = Nothing
+        Dim file As System.IO.Stream = Nothing
+        Dim output As FileStream = Nothing
+
         Try
 
 
@@ -535,17 +554,23 @@ Partial Module modPrincipal
                 wreq.Proxy = proxy
             End If
 
-            Dim wresp As System.Net.HttpWebResponse = CType(wreq.GetResponse(), System.Net.HttpWebResponse)
+            wresp = CType(wreq.GetResponse(), System.Net.HttpWebResponse)
 
-            Dim file As System.IO.Stream = wresp.GetResponseStream()
+            file = wresp.GetResponseStream()
             file.ReadTimeout = 10000
             Dim total As Integer = CInt(wresp.ContentLength)
             Dim reading = New Byte((total)) {}
             Dim totalBytesRead As Integer = reading.Length
             Dim startPos As Integer = 0
+            If total < 0 Then
+                Dim conteudo As New MemoryStream()
+                file.CopyTo(conteudo)
+                reading = conteudo.ToArray()
+                startPos = reading.Length
+            End If
             If pProgressBarEx IsNot Nothing Then
                 pProgressBarEx.Minimum = startPos
-                pProgressBarEx.Maximum = totalBytesRead - 1
+                pProgressBarEx.Maximum = Math.Max(startPos, totalBytesRead - 1)
             End If
             If pLabelArquivo IsNot Nothing Then
                 pLabelArquivo.Text = "Baixando arquivo '" & System.IO.Path.GetFileName(pArquivoDestino) & "'..."
@@ -572,7 +597,7 @@ Partial Module modPrincipal
 
             'Salva o arquivo no disco
             CriarPastas(pArquivoDestino)
-            Dim output As New FileStream(pArquivoDestino, FileMode.Create, FileAccess.Write)
+            output = New FileStream(pArquivoDestino, FileMode.Create, FileAccess.Write)
             output.Write(reading, 0, startPos)
 
             'Fecha os arquivos abertos
@@ -584,6 +609,12 @@ Partial Module modPrincipal
         Catch ex As Exception
 
             Return ex.Message
+
+        Finally
+
+            If output IsNot Nothing Then output.Close()
+            If file IsNot Nothing Then file.Close()
+            If wresp IsNot Nothing Then wresp.Close()
 
         End Try
 
