@@ -22,7 +22,7 @@ Module modValidaIe
 		sIE = GetNumericFromString(pInscricaoEstadual)
 		sUF = UCase(pUF)
 
-		If Len(sIE) = 9 And pUF = "BA" Then
+		If Len(sIE) = 9 And sUF = "BA" Then
 			Ret = IsIeValidaBahia(pInscricaoEstadual, pUF)
 			Return Ret
 		End If
