@@ -843,6 +843,8 @@ Public Class frmFaturasHtml
                 sendTo = Split(rs!email.Value.ToString, ";")
 
                 For Each sendMailTo As String In sendTo
+                    ' An empty piece, as after a trailing ";", is no address and is skipped.
+                    If sendMailTo.Trim = "" Then Continue For
                     ' "DOC" contacts go in To and every other type goes in CC. If the query fails,
                     ' both lists stay empty and Send throws, so the error text is returned.
                     If rs!tipo.Value.ToString = "DOC" Then
