@@ -161,7 +161,7 @@ Module modBoletoBancoDoNordeste
             sBuffer &= Format(rst.Fields("data_vencimento").Value, "ddMMyy")
 
             '133-145-9(13) Valor Documento
-            sBuffer &= CStr(rst.Fields("valor_documento").Value * 100).PadLeft(13, "0")
+            sBuffer &= CStr(CLng(Math.Round(rst.Fields("valor_documento").Value * 100))).PadLeft(13, "0")
 
             '146-148-9(3) Zeros
             sBuffer &= "000"

@@ -138,7 +138,7 @@ Module modBoletoBradesco
     strLivre &= pFatorVencimento
 
     'value digits
-    strLivre &= CStr(pValorDocumento * 100).PadLeft(10, "0")
+    strLivre &= CStr(CLng(Math.Round(pValorDocumento * 100))).PadLeft(10, "0")
 
     'agência
     strReferenciaBanco &= CStr(modPrincipal.GetConfig("boleto.cedente.agencia", Nothing, False, 0)).PadLeft(4, "0")
@@ -320,7 +320,7 @@ Module modBoletoBradesco
     strLDFatorVenctoValor &= pFatorVencimento
     ' Field 5 is rebuilt from the arguments rather than read from the barcode, so it must receive
     ' the same factor and value used for the barcode.
-    strLDFatorVenctoValor &= CStr(pValorDocumento * 100).PadLeft(10, "0")
+    strLDFatorVenctoValor &= CStr(CLng(Math.Round(pValorDocumento * 100))).PadLeft(10, "0")
 
     Return strLinhaDigitavel1 & " " & strLinhaDigitavel2 & " " & strLinhaDigitavel3 & " " & strLDCodigoBarras & " " & strLDFatorVenctoValor
 

@@ -201,7 +201,7 @@ Module modBoletoCaixaEconomica
                 strArquivo += Format(rst.Fields("data_vencimento").Value, "ddMMyyyy")                           ' 078-085 - Data de Vencimento  
                 ' The amount is written in cents and padded to 15: 1234.5 gives
                 ' "000000000123450".
-                strArquivo += (rst.Fields("valor_parcela").Value * 100).ToString.PadLeft(15, "0")               ' 086-100 - Valor Nominal do Título
+                strArquivo += Math.Round(rst.Fields("valor_parcela").Value * 100).ToString.PadLeft(15, "0")               ' 086-100 - Valor Nominal do Título
                 strArquivo += "00000"                                                                           ' 101-105 - Agência Encarregada da Cobrança 
                 strArquivo += "0"                                                                               ' 106-106 - DAC da Agência
                 strArquivo += "02"                                                                              ' 107-108 - Espécie do Título
@@ -349,7 +349,7 @@ Module modBoletoCaixaEconomica
         ' The amount is written in cents and padded to 10: 150.75 gives "0000015075". PadLeft
         ' never truncates, so a larger amount lengthens the barcode and shifts every later
         ' position.
-        strCampoLivre += (pValorDocumento * 100).ToString.PadLeft(10, "0")      ' 010 a 019 Valor Boleto
+        strCampoLivre += Math.Round(pValorDocumento * 100).ToString.PadLeft(10, "0")      ' 010 a 019 Valor Boleto
         strCampoLivre += stCodigoCedente                                        ' 020 a 025 Codigo do Cedente
         strCampoLivre += GetDvModulo11_CodigoBeneficiario_CampoLivreCodigoBarras(stCodigoCedente) ' 026 a 026 DV do Codigo do Cedente
         ' Takes characters 3-5, 1, 6-8, 2 and 9-17 of pNossoNumero, so it needs at least 17

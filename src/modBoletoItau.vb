@@ -103,7 +103,7 @@ Module modBoletoItau
             remessa += Format(rst.Fields("data_vencimento").Value, "ddMMyy") 'data de vencimento da fatura
             ' Example: 1234.5 becomes 123450 and then "0000000123450". valor_parcela must be in
             ' whole cents or the product's text is not a plain integer.
-            remessa += (rst.Fields("valor_parcela").Value * 100).ToString.PadLeft(13, "0") 'valor da fatura / parcela
+            remessa += Math.Round(rst.Fields("valor_parcela").Value * 100).ToString.PadLeft(13, "0") 'valor da fatura / parcela
             remessa += "341"
             remessa += "00000"
             remessa += "01"
@@ -176,7 +176,7 @@ Module modBoletoItau
         campoVencimentoValor = pFatorVencimento
         ' Example: 150.75 becomes 15075 and then "0000015075". PadLeft never cuts, so
         ' 100,000,000.00 or more makes the barcode longer than 44.
-        campoVencimentoValor += Convert.ToString(pValorDocumento * 100).PadLeft(10, "0")
+        campoVencimentoValor += Convert.ToString(Math.Round(pValorDocumento * 100)).PadLeft(10, "0")
 
         '`#### CAMPO LIVRE
         campoLivre = GetNumericFromString(pNossoNumero)
@@ -300,7 +300,7 @@ Module modBoletoItau
         campo4 += pFatorVencimento
         ' Same value × 100 conversion as GetCodigoBarras, so this field equals the barcode's
         ' factor and value.
-        campo4 += CStr(pValorDocumento * 100).PadLeft(10, "0")
+        campo4 += CStr(Math.Round(pValorDocumento * 100)).PadLeft(10, "0")
 
         Return campo0 & " " & campo1 & " " & campo2 & " " & campo3 & " " & campo4
     End Function
