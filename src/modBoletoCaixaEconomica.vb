@@ -118,6 +118,7 @@ Module modBoletoCaixaEconomica
         strArquivo += "00000000"                                                                            ' 200-207 - Data de Crédito  
         strArquivo += Space(33)                                                                             ' 208-240 - Brancos   
         strArquivo += vbNewLine
+        rstEmpresa.Close()
 
         ' Each instalment with a 'DOC' contact produces a P record followed by its Q record.
         ' They are numbered consecutively from 1 within the lot, so the second slip's records
@@ -146,6 +147,8 @@ Module modBoletoCaixaEconomica
             If Consultar(strSQL, rstSacado) <> "" Then
                 '-------------------------------------------------------------------------------------------------
                 ' CASO NÃO TENHA CONTATO NÃO TEM NADA PARA IMPRIMIR O BOLETO
+                ' An empty result leaves rstSacado open, and it is closed so the next query can open it.
+                If rstSacado.State = ADODB.ObjectStateEnum.adStateOpen Then rstSacado.Close()
                 rst.MoveNext()
             Else
 
