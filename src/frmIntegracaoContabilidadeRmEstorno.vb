@@ -93,6 +93,7 @@ Public Class frmIntegracaoContabilidadeRmEstorno
 
         Dim strSQL As String = ""
         Dim adoRegistros As New ADODB.Recordset
+        Dim strConsulta As String
 
         listLanctos.Items.Clear()
         txtValorTotal.Text = "0,00"
@@ -139,9 +140,10 @@ Public Class frmIntegracaoContabilidadeRmEstorno
 
         End If
 
-        ' Only an empty return from Consultar fills the list. Any other return, including "-1",
-        ' leaves the list empty and ends in the "no entries" message.
-        If Consultar(strSQL, adoRegistros) = "" Then
+        ' Only an empty return from Consultar fills the list. "-1" leaves the list empty and ends in
+        ' the "no entries" message, and an error text is shown.
+        strConsulta = Consultar(strSQL, adoRegistros)
+        If strConsulta = "" Then
 
             With pBar
 
@@ -198,6 +200,9 @@ Public Class frmIntegracaoContabilidadeRmEstorno
 
         If listLanctos.Items.Count > 0 Then
             btEstornar.Enabled = True
+        ElseIf strConsulta <> "" And strConsulta <> "-1" Then
+            MsgBox("Ocorreu um erro ao pesquisar os lançamentos!" & vbNewLine & vbNewLine & strConsulta, MsgBoxStyle.Exclamation)
+            btEstornar.Enabled = False
         Else
             MsgBox("Não existem lançamentos no período informado!", MsgBoxStyle.Information)
             btEstornar.Enabled = False
