@@ -137,7 +137,7 @@ Public Class frmCadastroFaturasJuros
     Private Sub LocalizarFaturaReferencia(ByVal pIdFatura As Integer)
         Dim strSQL As String = ""
         Dim strMsgErro As String = ""
-        Dim rYellow As New ADODB.Recordset
+        Dim rFatura As New ADODB.Recordset
 
 
         'Limpando o combo de parcelas ... **
@@ -152,15 +152,15 @@ Public Class frmCadastroFaturasJuros
         strSQL += "OR `data_vencimento` < `data_pagamento`) "
         strSQL += "ORDER BY `id_parcela`, `id_sub_parcela` "
 
-        strMsgErro = Consultar(strSQL, rYellow)
+        strMsgErro = Consultar(strSQL, rFatura)
 
         'Verificando o resultado da consulta de dados ... **
         Select Case strMsgErro
             Case ""     'Sem erros ... **
-                txtCodigoConcessao.Text = rYellow.Fields("id_concessao").Value
-                Do Until rYellow.EOF
-                    cbParcelas.Items.Add("Parcela " & Format(rYellow.Fields("id_parcela").Value, "00") & " / Sub-Parcela: " & rYellow.Fields("id_sub_parcela").Value & " (" & IIf(rYellow.Fields("flag_pago").Value = "S", "Pago em atraso", "Em aberto") & ")")
-                    rYellow.MoveNext()
+                txtCodigoConcessao.Text = rFatura.Fields("id_concessao").Value
+                Do Until rFatura.EOF
+                    cbParcelas.Items.Add("Parcela " & Format(rFatura.Fields("id_parcela").Value, "00") & " / Sub-Parcela: " & rFatura.Fields("id_sub_parcela").Value & " (" & IIf(rFatura.Fields("flag_pago").Value = "S", "Pago em atraso", "Em aberto") & ")")
+                    rFatura.MoveNext()
                 Loop
                 cbParcelas.SelectedIndex = 0
 
@@ -173,7 +173,7 @@ Public Class frmCadastroFaturasJuros
                 LimparCamposRef()
 
         End Select
-        If (rYellow.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rYellow.Close()
+        If (rFatura.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rFatura.Close()
         txtCodigoRef.SelectAll()
 
     End Sub
@@ -202,7 +202,7 @@ Public Class frmCadastroFaturasJuros
         If cbParcelas.SelectedIndex > -1 Then
             Dim strSQL As String = ""
             Dim strMsgErro As String = ""
-            Dim rYellow As New ADODB.Recordset
+            Dim rFatura As New ADODB.Recordset
 
             Dim id_fatura As Integer = txtCodigoRef.Text
             Dim id_parcela As Integer = Mid(cbParcelas.SelectedItem, 9, 2)
@@ -216,23 +216,23 @@ Public Class frmCadastroFaturasJuros
             strSQL += "AND `id_parcela` = " & id_parcela & " "
             strSQL += "AND `id_sub_parcela` = " & id_subParcela & " "
 
-            strMsgErro = Consultar(strSQL, rYellow)
+            strMsgErro = Consultar(strSQL, rFatura)
 
             'Verificando o resultado da consulta de dados ... **
             Select Case strMsgErro
                 Case ""     'Sem erros ... **
-                    dtpDataVencimentoRef.Value = rYellow.Fields("data_vencimento").Value
-                    If IsDBNull(rYellow.Fields("data_pagamento").Value) Then
+                    dtpDataVencimentoRef.Value = rFatura.Fields("data_vencimento").Value
+                    If IsDBNull(rFatura.Fields("data_pagamento").Value) Then
                         dtpDataPagamentoRef.Visible = False
                     Else
                         dtpDataPagamentoRef.Visible = True
-                        dtpDataPagamentoRef.Value = rYellow.Fields("data_pagamento").Value
+                        dtpDataPagamentoRef.Value = rFatura.Fields("data_pagamento").Value
                     End If
-                    txtValorParcelaRef.Text = Format(rYellow.Fields("valor_parcela").Value, "Standard")
-                    txtValorPagoRef.Text = Format(rYellow.Fields("valor_pago").Value, "Standard")
+                    txtValorParcelaRef.Text = Format(rFatura.Fields("valor_parcela").Value, "Standard")
+                    txtValorPagoRef.Text = Format(rFatura.Fields("valor_pago").Value, "Standard")
 
-                    txtCodigoCliente.Text = rYellow.Fields("codigo_ons").Value
-                    txtRazaoSocial.Text = rYellow.Fields("razao_social").Value.ToString
+                    txtCodigoCliente.Text = rFatura.Fields("codigo_ons").Value
+                    txtRazaoSocial.Text = rFatura.Fields("razao_social").Value.ToString
 
                 Case "-1"   'Nenhum registro foi encontrado com os dados especificados ... **
                     MsgBox("A parcela especificada não foi encontrada!", MsgBoxStyle.Exclamation)
@@ -243,7 +243,7 @@ Public Class frmCadastroFaturasJuros
                     LimparCamposRef()
 
             End Select
-            If (rYellow.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rYellow.Close()
+            If (rFatura.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rFatura.Close()
         Else
             LimparCamposRef()
         End If
@@ -435,7 +435,7 @@ Public Class frmCadastroFaturasJuros
     Public Sub LocalizarFaturaJuros(ByVal pIdFatura As Integer)
         Dim strSQL As String = ""
         Dim strMsgErro As String = ""
-        Dim rYellow As New ADODB.Recordset
+        Dim rFatura As New ADODB.Recordset
         Dim rParcelas As New ADODB.Recordset
 
         'Pesquisando os dados da parcela especificada ... **
@@ -445,22 +445,22 @@ Public Class frmCadastroFaturasJuros
         strSQL += "AND `f`.`id_fatura` = " & pIdFatura & " "
         strSQL += "AND `tipo_fatura` = 'juros' "
 
-        strMsgErro = Consultar(strSQL, rYellow)
+        strMsgErro = Consultar(strSQL, rFatura)
 
         'Verificando o resultado da consulta de dados ... **
         Select Case strMsgErro
             Case ""     'Sem erros ... **
                 txtCodigoPrincipal.Text = Format(pIdFatura, "000000")
                 txtCodigo.Text = txtCodigoPrincipal.Text
-                txtCodigoConcessao.Text = rYellow.Fields("id_concessao").Value
-                dtpCompetencia.Value = DateSerial(rYellow.Fields("ano_fatura").Value, rYellow.Fields("mes_fatura").Value, 1)
-                txtValor.Text = Format(rYellow.Fields("valor_total").Value, "Standard")
-                dtpDataEmissao.Value = rYellow.Fields("data_emissao").Value
-                dtpDataVencimento.Value = rYellow.Fields("data_vencimento").Value
+                txtCodigoConcessao.Text = rFatura.Fields("id_concessao").Value
+                dtpCompetencia.Value = DateSerial(rFatura.Fields("ano_fatura").Value, rFatura.Fields("mes_fatura").Value, 1)
+                txtValor.Text = Format(rFatura.Fields("valor_total").Value, "Standard")
+                dtpDataEmissao.Value = rFatura.Fields("data_emissao").Value
+                dtpDataVencimento.Value = rFatura.Fields("data_vencimento").Value
 
-                txtValorCorrecao.Text = Format(rYellow.Fields("valor_correcao").Value, "Standard")
-                txtValorMulta.Text = Format(rYellow.Fields("valor_multa").Value, "Standard")
-                txtValorJuros.Text = Format(rYellow.Fields("valor_juros").Value, "Standard")
+                txtValorCorrecao.Text = Format(rFatura.Fields("valor_correcao").Value, "Standard")
+                txtValorMulta.Text = Format(rFatura.Fields("valor_multa").Value, "Standard")
+                txtValorJuros.Text = Format(rFatura.Fields("valor_juros").Value, "Standard")
 
                 LimparCamposRef()
 
@@ -469,9 +469,9 @@ Public Class frmCadastroFaturasJuros
                 strSQL += "FROM " & strTabelaClientes & " c, faturas f, faturas_det p "
                 strSQL += "WHERE c.codigo_ons = f.codigo_ons "
                 strSQL += "AND f.id_fatura = p.id_fatura "
-                strSQL += "AND p.id_fatura = " & rYellow.Fields("juros_id_fatura_ref").Value & " "
-                strSQL += "AND p.id_parcela = " & rYellow.Fields("juros_id_parcela_ref").Value & " "
-                strSQL += "AND p.id_sub_parcela = " & rYellow.Fields("juros_id_sub_parcela_ref").Value & " "
+                strSQL += "AND p.id_fatura = " & rFatura.Fields("juros_id_fatura_ref").Value & " "
+                strSQL += "AND p.id_parcela = " & rFatura.Fields("juros_id_parcela_ref").Value & " "
+                strSQL += "AND p.id_sub_parcela = " & rFatura.Fields("juros_id_sub_parcela_ref").Value & " "
 
                 strMsgErro = Consultar(strSQL, rParcelas)
 
@@ -514,7 +514,7 @@ Public Class frmCadastroFaturasJuros
                 MsgBox("Ocorreu um erro ao consultar a fatura especificada!", MsgBoxStyle.Exclamation)
 
         End Select
-        If (rYellow.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rYellow.Close()
+        If (rFatura.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rFatura.Close()
         txtCodigo.Select()
         txtCodigo.SelectAll()
 
