@@ -327,20 +327,6 @@ Partial Module modPrincipal
                                 strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_LIQUIDO1]", Format(dblVlrParcelaAux, "Standard"))
                             End If
 
-                            Dim i As Integer
-
-                            ' The template has slots 1 to 3. With a single instalment, slots 2 and
-                            ' 3 are blanked so no raw tags remain.
-                            For i = 2 To 3
-                                strMsgFatura = Replace(strMsgFatura, "[ITENS.SEQ_FATURA" & i & "]", "")
-                                strMsgFatura = Replace(strMsgFatura, "[ITENS.DAT_VENCTO" & i & "]", "")
-                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_FATURA" & i & "]", "")
-                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_COFINS" & i & "]", "")
-                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_CSLL" & i & "]", "")
-                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_IRRF" & i & "]", "")
-                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_PIS" & i & "]", "")
-                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_LIQUIDO" & i & "]", "")
-                            Next
                         ' AbsolutePosition is 1-based, so rows 1, 2 and 3 fill template slots 1, 2
                         ' and 3 in id_parcela order.
                         Case 2, 3
@@ -460,21 +446,22 @@ Partial Module modPrincipal
                                 End If
                                 rsItensFatura.MoveNext()
                             End While
-
-                            Dim j As Integer
-
-                            ' Slots beyond the number of instalments are blanked so no raw tags remain.
-                            For j = rsItensFatura.RecordCount + 1 To 3
-                                strMsgFatura = Replace(strMsgFatura, "[ITENS.SEQ_FATURA" & j & "]", "")
-                                strMsgFatura = Replace(strMsgFatura, "[ITENS.DAT_VENCTO" & j & "]", "")
-                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_FATURA" & j & "]", "")
-                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_COFINS" & j & "]", "")
-                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_CSLL" & j & "]", "")
-                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_IRRF" & j & "]", "")
-                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_PIS" & j & "]", "")
-                                strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_LIQUIDO" & j & "]", "")
-                            Next
                     End Select
+
+                    ' The template has slots 1 to 3. Slots beyond the number of instalments are
+                    ' blanked so no raw tags remain.
+                    If rsItensFatura.RecordCount > 0 Then
+                        For i As Integer = rsItensFatura.RecordCount + 1 To 3
+                            strMsgFatura = Replace(strMsgFatura, "[ITENS.SEQ_FATURA" & i & "]", "")
+                            strMsgFatura = Replace(strMsgFatura, "[ITENS.DAT_VENCTO" & i & "]", "")
+                            strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_FATURA" & i & "]", "")
+                            strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_COFINS" & i & "]", "")
+                            strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_CSLL" & i & "]", "")
+                            strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_IRRF" & i & "]", "")
+                            strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_PIS" & i & "]", "")
+                            strMsgFatura = Replace(strMsgFatura, "[ITENS.VLR_LIQUIDO" & i & "]", "")
+                        Next
+                    End If
 
                     ' The total is the sum of net values when retention applies, otherwise the sum
                     ' of gross instalment values.
