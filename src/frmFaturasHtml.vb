@@ -830,13 +830,13 @@ Public Class frmFaturasHtml
 
         strErrSql = Consultar(strSql, rs)
 
+        ' Recipients are cleared because the message object is shared across invoices in a batch,
+        ' also when no contact receives invoices ("-1") or the query fails.
+        myMail.To.Clear()
+        myMail.CC.Clear()
         If strErrSql = "" Then
             Dim sendTo() As String
 
-            ' Recipients are cleared because the message object is shared across invoices in a
-            ' batch.
-            myMail.To.Clear()
-            myMail.CC.Clear()
             Do While rs.EOF = False
                 ' The e-mail field may hold several addresses separated by ";". Each one is
                 ' trimmed and added under the same contact name.
@@ -860,15 +860,15 @@ Public Class frmFaturasHtml
         ' BUSCA OS DADOS NO BANCO PARA RECUPERAR NOME E EMAIL DO CONTATO DO CLIENTE (FIM)
 
         ' ANEXAR AQUI A FATURA EM HTML (INÍCIO)
+        ' Clearing here drops the previous invoice's attachments from the shared message before
+        ' this invoice's files are added, also when the invoice itself is not attached.
+        myMail.Attachments.Clear()
         ' Caso esteja configurado para anexar a fatura no email, anexa o arquivo HTML à mensagem
         If GetConfig("sistema.email.anexarFatura", True, True, 0) = True Then
             ' The attachment name follows the disk export layout: client code, period without "/",
             ' six-digit id. This attachment is encoded with Encoding.Default, while disk export
             ' writes Unicode.
             myAnexo = New MemoryStream(System.Text.Encoding.Default.GetBytes(modPrincipal.GetFaturaHtml(pIdFatura, pLogoFatura, "", "")))
-            ' Clearing here drops the previous invoice's attachments from the shared message
-            ' before this invoice's files are added.
-            myMail.Attachments.Clear()
             myMail.Attachments.Add(New Attachment(myAnexo, pIdCliente & Replace(pPeriodo, "/", "") & Format(pIdFatura, "000000") & ".html", "text/html"))
         End If
         ' ANEXAR AQUI A FATURA EM HTML (FIM)

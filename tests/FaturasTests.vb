@@ -138,6 +138,15 @@ Public Class FaturasTests
         Assert.Contains("To: ""Ana"" <ana@cliente.example>", mensagem)
         Assert.Contains("Cc: ""Bruno"" <bruno@cliente.example>", mensagem)
         Assert.Contains("1234032024000001.html", mensagem)
+        ' O único contato do cliente 1300 não recebe faturas: a fatura 3 não vai para os contatos da anterior.
+        ExecutarSql("INSERT INTO clientes (codigo_ons, sigla, razao_social) VALUES (1300, 'BETA', 'Beta S.A.')")
+        ExecutarSql("INSERT INTO contatos (id, nome, email) VALUES (3, 'Carla', 'carla@beta.example')")
+        ExecutarSql("INSERT INTO clientes_contatos (id_cliente, id_contato, tipo, enviar_fatura) VALUES (1300, 3, 'DOC', 'Não')")
+        ExecutarSql("INSERT INTO faturas (id_fatura, id_concessao, codigo_ons, tipo_fatura, mes_fatura, ano_fatura, data_emissao) VALUES (3, 1, 1300, 'cct', 3, 2024, '2024-04-01')")
+        frm.rbPorFaixaFatura.Checked = True : frm.txtFaixaInicial.Text = "2" : frm.txtFaixaFinal.Text = "3"
+        frm.btLocalizar.PerformClick()
+        ResponderMensagens(Sub() frm.btExecutar.PerformClick(), DialogResult.Yes, DialogResult.No, DialogResult.No)
+        Assert.Contains("Erro ao enviar a fatura 000003!", frm.lbLog.Items(frm.lbLog.Items.Count - 1).ToString())
         FecharJanelas()
     End Sub
 
