@@ -74,6 +74,7 @@ Public Class frmFaturasHtml
     End Sub
 
     ''' <summary>
+    ''' With automatic NF-e numbering the number is an NF-e number, otherwise an invoice id.
     ''' Any query error, including no rows ("-1"), returns "0000" rather than failing.
     ''' </summary>
     Private Function GetCodigoOns(ByVal pIdFatura As Integer) As String
@@ -83,7 +84,7 @@ Public Class frmFaturasHtml
 
         strSql = "SELECT `codigo_ons` "
         strSql &= "FROM `faturas` "
-        strSql &= "WHERE `id_fatura` = " & pIdFatura & " "
+        strSql &= "WHERE " & IIf(numeracaoAutomaticaNFe, "`id_nfe`", "`id_fatura`") & " = " & pIdFatura & " "
 
         ' In this file, Consultar returns "" on success and "-1" when no rows come back; any other
         ' text is an error message.

@@ -171,12 +171,18 @@ Public Class FaturasTests
         Configurar("sistema.nfe.exportarXml", "Boolean", "True")
         Configurar("sistema.nfe.caminhoRepositorio", "String", pasta)
         ExecutarSql("UPDATE faturas SET id_nfe = 7 WHERE id_fatura = 1")
+        ' O NFE.TXT acha o cliente pelo número da NF-e (7) quando a numeração é automática.
+        Configurar("sistema.nfe.ativa", "Boolean", "True")
+        Configurar("sistema.nfe.gerarNfeTxt", "Boolean", "True")
+        Configurar("sistema.nfe.numeracaoAutomatica", "Boolean", "True")
+        File.Copy(NFeTests.XmlExemplo, Path.Combine(Directory.CreateDirectory(Path.Combine(pasta, "2024-03")).FullName, NFeTests.Chave & "-procNfe.xml"))
         Dim frm = ListarFatura1()
         frm.rbGerarDisco.Checked = True
         Dim msgs = ResponderMensagens(Sub() frm.btExecutar.PerformClick())
         Assert.Equal("Faturas exportadas com sucesso!", msgs.Last())
         Assert.Contains("Distribuidora Exemplo S.A.", File.ReadAllText(Path.Combine(pasta, "2024-03", "1234032024000001.html")))
         Assert.Equal("1234;1234032024000001.html" & vbCrLf, File.ReadAllText(Path.Combine(pasta, "2024-03", "FATURAS.TXT")))
+        Assert.Equal("1234;" & NFeTests.Chave & "-procNfe.xml" & vbCrLf, File.ReadAllText(Path.Combine(pasta, "2024-03", "NFE.TXT")))
         Assert.Contains(" - 000001", Application.OpenForms.OfType(Of frmJanelaNotificacao).Single().txtNotificacao.Text)
         FecharJanelas()
         Directory.Delete(pasta, True)

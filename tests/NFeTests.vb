@@ -8,8 +8,8 @@ Imports System.IO
 ''' </summary>
 Public Class NFeTests
 
-    Private Const Chave As String = "52240312345678000195550010000000071000000071"
-    Private ReadOnly XmlExemplo As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "NFeExemplo.xml")
+    Friend Const Chave As String = "52240312345678000195550010000000071000000071"
+    Friend Shared ReadOnly XmlExemplo As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "NFeExemplo.xml")
 
     ' Cliente 1234 (CNPJ válido, IE "ISENTO") e a fatura 7 (AVC, 03/2024) com uma parcela.
     Private Sub PrepararFatura()
