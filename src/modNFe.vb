@@ -361,19 +361,16 @@ Module modNFe
                     ' Only the first <dup> is used. Its dVenc must convert to Date, and a missing
                     ' <dup> gives "", which throws.
                     dtDuplicata1Venc = GetDataSetColumnValue("dup", "dVenc", xmlDSet)
-                    ' The vDup value as converted is divided by 100 before matching. For example,
-                    ' a converted value of 150000 becomes 1500.
-                    numDuplicata1Vdup = GetDataSetColumnValue("dup", "vDup", xmlDSet) / 100
+                    ' vDup is written with a dot as the decimal mark, e.g. "1500.25" or "1500".
+                    numDuplicata1Vdup = Double.Parse(GetDataSetColumnValue("dup", "vDup", xmlDSet), Globalization.CultureInfo.InvariantCulture)
 
                     If strCnpjGet = pCnpjEmitente Then
 
-                        ' The amount has to come out with a dot as the decimal mark. "##,##0.00"
-                        ' gives "1.234,56" under a culture that uses a comma for decimals;
-                        ' removing "." and then turning "," into "." gives "1234.56".
+                        ' The amount has to come out with a dot as the decimal mark, e.g. "1234.56".
                         sSql = "SELECT c.`id_fatura` " &
                             "FROM  faturas_det d, " &
                             "faturas c " &
-                            "WHERE d.valor_parcela =" & Replace(Replace(Format(numDuplicata1Vdup, "##,##0.00"), ".", ""), ",", ".") & " " &
+                            "WHERE d.valor_parcela =" & numDuplicata1Vdup.ToString("0.00", Globalization.CultureInfo.InvariantCulture) & " " &
                             "and d.data_vencimento = '" & Format(dtDuplicata1Venc, "yyyy-MM-dd") & "' " &
                             "and d.`id_fatura` =c.`id_fatura`  " &
                             "AND c.codigo_ons='" & SetStringMySql(strCodOns) & "'"

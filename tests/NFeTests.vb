@@ -119,6 +119,13 @@ Public Class NFeTests
             Assert.Equal({"Importação concluída!"}, ResponderMensagens(Sub() frm.btImportar.PerformClick()))
             Assert.Equal(Chave & "7", ConsultarValor("SELECT CONCAT(chave_acesso_nfe, id_nfe) FROM faturas WHERE id_fatura = 7"))
         Next
+        ' A busca forçada lê vDup com ponto decimal, também sem casas decimais ("1500").
+        ExecutarSql("UPDATE faturas SET chave_acesso_nfe = NULL")
+        ExecutarSql("UPDATE faturas_det SET valor_parcela = 1500")
+        Dim strXml As String = Directory.GetFiles(Path.Combine(strRepositorio, "2024-03")).Single()
+        File.WriteAllText(strXml, File.ReadAllText(strXml).Replace("<vDup>1500.25</vDup>", "<vDup>1500</vDup>"))
+        Assert.Equal({"Importação concluída!"}, ResponderMensagens(Sub() frm.btImportar.PerformClick()))
+        Assert.Equal(Chave, ConsultarValor("SELECT chave_acesso_nfe FROM faturas WHERE id_fatura = 7"))
         frm.chkImportarSomenteAusentes.Checked = True
         Assert.Equal({"As Chaves de Acesso para o período selecionado já foram importadas!"}, ResponderMensagens(Sub() frm.btImportar.PerformClick()))
         FecharJanelas()
