@@ -283,9 +283,8 @@ Partial Module modPrincipal
                 blnMascara = False
 
                 ' The field name is trimmed before lookup, and a mask made only of spaces counts
-                ' as no mask.
-                sCampo = Tabela.Fields(Trim(sCampo)).Value
-                If Len(Trim(sTmp)) > 0 Then sCampo = Format(sCampo, sTmp)
+                ' as no mask. The mask applies to the column's own value, and NULL gives "".
+                If Len(Trim(sTmp)) > 0 Then sCampo = Format(Tabela.Fields(Trim(sCampo)).Value, sTmp) Else sCampo = Tabela.Fields(Trim(sCampo)).Value.ToString
                 sRet &= sCampo
 
                 sCampo = ""

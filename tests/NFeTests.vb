@@ -80,6 +80,8 @@ Public Class NFeTests
         frmDono.Show()
         Dim frm As New frmNFeExportarArquivoTexto
         frm.Show(frmDono)
+        ' A mensagem de ICMS (cliente e empresa em GO) aplica a máscara ao valor da coluna e deixa vazio um campo nulo.
+        Configurar("sistema.nfe.mensagemIcmsDentroEstado", "String", "ICMS [valor_total,0.000] em [data_emissao,yyyy-MM-dd] [chave_acesso_nfe]")
         frm.dtpCompetencia.Value = New Date(2024, 3, 1)
         frm.btAnalisar.PerformClick()
         Assert.Equal({"000007", "7", "S"}, {frm.lvFaturas.Items.Cast(Of ListViewItem).Single().Text, Textos(frm.lvFaturas, 4)(0), Textos(frm.lvFaturas, 5)(0)})
@@ -93,6 +95,7 @@ Public Class NFeTests
         Assert.Contains("|1|1|5208707|", strTexto)
         Assert.Contains("E02|11222333000181|", strTexto)
         Assert.Contains("Y07|001|2024-04-15|1500.25|", strTexto)
+        Assert.Contains("Z|ICMS 1500,250 em 2024-04-01 |", strTexto)
         ' A pasta fica lembrada para a próxima vez.
         frm = New frmNFeExportarArquivoTexto
         frm.Show(frmDono)
