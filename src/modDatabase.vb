@@ -186,8 +186,8 @@ Module modDatabase
             Dim strResult As String
             strResult = FatTransmissão.NET.Consultar(sql, rs)
 
-            ' The grid is rebuilt on "" and on "-1" (no rows: an empty grid). An error leaves the
-            ' previous grid as it was, and the text from Consultar is not shown.
+            ' The grid is rebuilt on "" and on "-1" (no rows: an empty grid). An error empties the
+            ' grid and shows the text from Consultar.
             If strResult = "" Or strResult = "-1" Then
                 ' Clearing first keeps the columns of an earlier query from staying beside the new
                 ' ones.
@@ -204,6 +204,9 @@ Module modDatabase
                 Loop
                 pDataGridView.DataSource = ds
                 pDataGridView.DataMember = "Tabela"
+            Else
+                pDataGridView.DataSource = Nothing
+                MessageBox.Show(strResult, "Mensagem do sistema", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign)
             End If
 
         Catch ex As Exception
