@@ -84,6 +84,7 @@ Partial Module modPrincipal
             oReportDocument.Load(My.Application.Info.DirectoryPath & "\Report\" & ArquivoRelatorio)
         Catch ex As Exception
             MsgBox("Não foi possível localizar o arquivo `" & ArquivoRelatorio & "`!", MsgBoxStyle.Critical)
+            oReportDocument.Dispose()
             Return
         End Try
 
@@ -120,6 +121,7 @@ Partial Module modPrincipal
         ' 57 and parcela 2 give "1234" & "03" & ano & "000057" & "2". pCaminhoBoleto must not end
         ' in "\", because one is added here.
         oReportDocument.ExportToDisk(CrystalDecisions.[Shared].ExportFormatType.PortableDocFormat, pCaminhoBoleto & "\" & rsBoleto.Fields("codigo_ons").Value & Format(rsBoleto.Fields("mes_fatura").Value, "00") & rsBoleto.Fields("ano_fatura").Value & Format(rsBoleto.Fields("id_fatura").Value, "000000") & rsBoleto.Fields("id_parcela").Value & ".pdf")
+        oReportDocument.Dispose()
 
     End Sub
 
@@ -449,6 +451,7 @@ Partial Module modPrincipal
             oReportDocument.Load(My.Application.Info.DirectoryPath & "\Report\" & ArquivoRelatorio)
         Catch ex As Exception
             MsgBox("Não foi possível localizar o arquivo `" & ArquivoRelatorio & "`!", MsgBoxStyle.Critical)
+            oReportDocument.Dispose()
             Return Nothing
         End Try
 
@@ -473,7 +476,8 @@ Partial Module modPrincipal
 
 
         ' retorna o boleto em PDF
-        Return oReportDocument.ExportToStream(CrystalDecisions.[Shared].ExportFormatType.PortableDocFormat)
+        GetBoletoStream = oReportDocument.ExportToStream(CrystalDecisions.[Shared].ExportFormatType.PortableDocFormat)
+        oReportDocument.Dispose()
 
     End Function
 
