@@ -91,7 +91,7 @@ Partial Public Class frmPrincipal
 
         Dim strRemoteAssistFile As String = "TeamViewerQS_pt-idcjpcn7zq.exe"
         Dim strRemoteAssistFullPath As String = My.Application.Info.DirectoryPath & "\" & strRemoteAssistFile
-        Dim strRemoteAssistUrl As String = "http://www.update-server.example/update/TeamViewerQS/" & strRemoteAssistFile
+        Dim strRemoteAssistUrl As String = "https://www.update-server.example/update/TeamViewerQS/" & strRemoteAssistFile
 
         If Not System.IO.File.Exists(strRemoteAssistFullPath) Then
 

@@ -1,5 +1,6 @@
 Imports System.Net
 Imports System.Net.Sockets
+Imports System.Security.Cryptography.X509Certificates
 
 Public Class AjudaTests
 
@@ -26,21 +27,33 @@ Public Class AjudaTests
         Dim servidor As New TcpListener(IPAddress.Loopback, 0)
         servidor.Start()
         Dim pedido As String = ""
+        ' O proxy abre o túnel pedido e faz o papel do servidor HTTPS, com um certificado próprio
+        ' (ServidorHttps.pfx, sem senha) que só este teste aceita.
+        Dim certificado As New X509Certificate2(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "ServidorHttps.pfx"), "")
+        ServicePointManager.ServerCertificateValidationCallback = Function(origem, cert, cadeia, erros) cert.GetCertHashString() = certificado.GetCertHashString()
         Dim atendimento = Threading.Tasks.Task.Run(Sub()
                                                        Using cliente = servidor.AcceptTcpClient(), fluxo = cliente.GetStream()
                                                            Dim buffer(4095) As Byte
                                                            pedido = Text.Encoding.ASCII.GetString(buffer, 0, fluxo.Read(buffer, 0, buffer.Length))
-                                                           Dim cabecalho = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: " & Programa.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
-                                                           fluxo.Write(cabecalho, 0, cabecalho.Length)
-                                                           fluxo.Write(Programa, 0, Programa.Length)
+                                                           Dim tunel = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 Connection established" & vbCrLf & vbCrLf)
+                                                           fluxo.Write(tunel, 0, tunel.Length)
+                                                           Using tls As New Security.SslStream(fluxo)
+                                                               tls.AuthenticateAsServer(certificado)
+                                                               pedido &= Text.Encoding.ASCII.GetString(buffer, 0, tls.Read(buffer, 0, buffer.Length))
+                                                               Dim cabecalho = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: " & Programa.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+                                                               tls.Write(cabecalho, 0, cabecalho.Length)
+                                                               tls.Write(Programa, 0, Programa.Length)
+                                                           End Using
                                                        End Using
                                                    End Sub)
         Try
             SolicitarAssistencia(CType(servidor.LocalEndpoint, IPEndPoint).Port)
             atendimento.Wait(5000)
-            Assert.StartsWith("GET http://www.update-server.example/update/TeamViewerQS/TeamViewerQS_pt-idcjpcn7zq.exe", pedido)
+            Assert.StartsWith("CONNECT www.update-server.example:443 ", pedido)
+            Assert.Contains("GET /update/TeamViewerQS/TeamViewerQS_pt-idcjpcn7zq.exe HTTP/1.1", pedido)
             Assert.Equal(Programa, IO.File.ReadAllBytes(Arquivo))
         Finally
+            ServicePointManager.ServerCertificateValidationCallback = Nothing
             servidor.Stop()
             IO.File.Delete(Arquivo)
         End Try
