@@ -284,7 +284,8 @@ Partial Module modPrincipal
 
                 ' The field name is trimmed before lookup, and a mask made only of spaces counts
                 ' as no mask. The mask applies to the column's own value, and NULL gives "".
-                If Len(Trim(sTmp)) > 0 Then sCampo = Format(Tabela.Fields(Trim(sCampo)).Value, sTmp) Else sCampo = Tabela.Fields(Trim(sCampo)).Value.ToString
+                Dim valorCampo As Object = Tabela.Fields(Trim(sCampo)).Value
+                sCampo = If(Len(Trim(sTmp)) > 0, Format(valorCampo, sTmp), valorCampo.ToString)
                 sRet &= sCampo
 
                 sCampo = ""
